@@ -1,0 +1,49 @@
+Partial Class frmTool
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents numPg2_DateCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_DateRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents numPg2_TitleCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents numPg2_TitleRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents btnPg2_Refer As System.Windows.Forms.Button
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cmbPg2_Line4 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPg2_Line3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPg2_Line2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPg2_Line1 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents opPg2_ReportTypeC As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlPg2_Cycle As System.Windows.Forms.Panel
+    Friend WithEvents lblPg2_Cycle As System.Windows.Forms.Label
+    Friend WithEvents cmbPg2_Cycle As System.Windows.Forms.ComboBox
+    Friend WithEvents opPg2_ReportTypeY As System.Windows.Forms.RadioButton
+    Friend WithEvents opPg2_ReportTypeM As System.Windows.Forms.RadioButton
+    Friend WithEvents opPg2_ReportTypeD As System.Windows.Forms.RadioButton
+    Friend WithEvents ckPg2_PointIDVisible As System.Windows.Forms.CheckBox
+    Friend WithEvents txtPg2_TemplatFileName As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txtPg2_PageTitle As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents btnPg2_Exit As System.Windows.Forms.Button
+    Friend WithEvents btnPg2_Save As System.Windows.Forms.Button
+    Friend WithEvents btnPg2_PageList As System.Windows.Forms.Button
+    Friend WithEvents btnPg2_Delete As System.Windows.Forms.Button
+    Friend WithEvents btnPg2_Insert As System.Windows.Forms.Button
+    Friend WithEvents btnPg2_Copy As System.Windows.Forms.Button
+    Friend WithEvents ckPg2_AutomaticPrint As System.Windows.Forms.CheckBox
+    Friend WithEvents ckPg2_Effective As System.Windows.Forms.CheckBox
+    Friend WithEvents numPg2_Page As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents tbPointSetting As System.Windows.Forms.TabPage
+    Friend WithEvents btnPg3_Exit As System.Windows.Forms.Button
+    Friend WithEvents btnPg3_Save As System.Windows.Forms.Button
+End Class

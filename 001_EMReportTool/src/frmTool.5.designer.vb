@@ -1,0 +1,55 @@
+Partial Class frmTool
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtPg3_FileType As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblVer As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents btnPg1_Edit3 As System.Windows.Forms.Button
+    Friend WithEvents btnPg1_Edit2 As System.Windows.Forms.Button
+    Friend WithEvents btnPg1_Edit1 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoTagNonShow As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoTagShow As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbPg2_ReportTypeD As System.Windows.Forms.ComboBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents numPg2_FindingCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_FindingRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_StatisticsDataCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_StatisticsDataRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_CollectionDataCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_CollectionDataRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_DateDataCol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents numPg2_DateDataRow As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtPageSheetName As System.Windows.Forms.TextBox
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnPg1_Refer7 As System.Windows.Forms.Button
+    Friend WithEvents txtPg1_TemporaryFolder As System.Windows.Forms.TextBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents opPg3_PointType4 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Friend WithEvents rdPg2_Calculate01 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdPg2_Calculate05 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdPg2_Calculate04 As System.Windows.Forms.RadioButton
+End Class
