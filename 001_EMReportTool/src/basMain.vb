@@ -40,6 +40,7 @@ Module basMain
     Public csFormTitleTELVATEC As String = "EMREPORT NEO for TELVATEC"
     Public csFormTitleNEO As String = "EMREPORT NEO"
     Public csFormTitlePRO As String = "EMREPORT PRO"
+    Public csFormTitleSANKI As String = "EMREPORT for SANKI"
 
     '---------------------------------------------------------------------------------------------------
     ''' <summary>暗号化</summary> 

@@ -222,7 +222,7 @@ Public Class clsCalculateParser
     Private Sub mMakeRefTag(ByVal inTargetTagNo As Integer)
         Dim blnIsRefTag As Boolean
 
-        For Each r As DataRowView In New DataView(Me.moTagList, "[TagNo] <> " & inTargetTagNo.ToString & " And [TagType] = " & clsDataManage_DataTag.enTagType.TagType_Invalid, "", DataViewRowState.CurrentRows)
+        For Each r As DataRowView In New DataView(Me.moTagList, "[TagNo] <> " & inTargetTagNo.ToString & " And [TagType] = " & clsDataManage_DataTag.enTagType.TagType_None, "", DataViewRowState.CurrentRows)
             blnIsRefTag = mIsRefTag(inTargetTagNo, r)
             If blnIsRefTag Then
                 mAddRefTag(CType(r.Item(csFieldName_TagNo), Integer))
@@ -231,7 +231,7 @@ Public Class clsCalculateParser
     End Sub
 
     Private Sub mCheckTagExist(ByVal inTagNo As Integer, Optional ByVal inErrorPosIndex As Integer = -1, Optional ByVal inErrorPosLength As Integer = -1)
-        Dim drv As New DataView(moTagList, "[TagNo] = " & inTagNo.ToString & " And [TagType] <> " & clsDataManage_DataTag.enTagType.TagType_Invalid, "", DataViewRowState.CurrentRows)
+        Dim drv As New DataView(moTagList, "[TagNo] = " & inTagNo.ToString & " And [TagType] <> " & clsDataManage_DataTag.enTagType.TagType_None, "", DataViewRowState.CurrentRows)
         If drv.Count = 0 Then
             ' The message shows the tag number with four digits, so 12 appears as "0012".
             Throw New clsException_SyntaxError("タグNo.%TagNo%のタグは存在しません。".Replace("%TagNo%", Format(inTagNo, "0000")), inErrorPosIndex, inErrorPosLength)

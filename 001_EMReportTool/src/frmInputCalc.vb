@@ -444,7 +444,7 @@ Public Class frmInputCalc
         ' concatenated as its numeric value. If m_intMaxTag was never set it is 0, and only tags
         ' numbered 0 or less appear. The filter and the column lookups below need TagNo, TagType,
         ' TagID and TagName columns in moTagList.
-        gridTag.DataSource = New DataView(moTagList, csFieldName_TagType & " <> " & enTagType.TagType_Dummy & " AND " & buf, csFieldName_TagNo & " ASC", DataViewRowState.CurrentRows)
+        gridTag.DataSource = New DataView(moTagList, csFieldName_TagType & " <> " & clsDataManage_DataTag.enTagType.TagType_None & " AND " & buf, csFieldName_TagNo & " ASC", DataViewRowState.CurrentRows)
         For Each colBuf In gridTag.Columns
             Select Case colBuf.Name
                 Case csFieldName_TagNo, csFieldName_TagID, csFieldName_TagName

@@ -5,6 +5,10 @@ Partial Public Class frmTool
 
 #Region "  定数定義  "
 
+    Private Class csEditMode
+        Public Const EditMode_Delete As String = "削除"     '編集モード「削除」
+    End Class
+
 #End Region
 
 #Region "  列挙型定義  "
@@ -12,6 +16,10 @@ Partial Public Class frmTool
     Private Enum enCellStatus
         CellStatus_InputOK = 1
         CellStatus_InputNG = 2
+    End Enum
+
+    Private Enum eFieldType
+        FieldType_Tag = 2           'データタグ設定タブ
     End Enum
 
 #End Region
@@ -103,7 +111,7 @@ Partial Public Class frmTool
         Dim oProcCell As DataGridViewComboBoxCell = inRow.Cells(csGridFieldName_DispProcType)
         ' The process type is editable only for normal tags and for -99, which means no measured
         ' value.
-        If intTagType = clsDataManage_DataTag.enTagType.TagType_Normal Then
+        If intTagType = clsDataManage_DataTag.enTagType.TagType_PresentValue Then
             '通常項目
             Call mDataTag_SetCellStyle(oProcCell, enCellStatus.CellStatus_InputOK)
         ElseIf intTagType = -99 Then

@@ -659,6 +659,144 @@ Partial Public Class frmTool
         If mSaveFormerData = 0 Then mClearTabPagesText(inTabPageIndex)
 
     End Function
+#Region "  内部メソッドの定義（タブページ２）   "
+    '********************************************************************************
+    '*  機能     : ページレイアウトタブ表示処理
+    '*  返り値   : なし
+    '*  機能説明 : gPageFileのページ(1～100)の内容を画面とポイント一覧に表示する
+    '********************************************************************************
+    Private Sub mTabPage2_Setting(ByVal inPageNo As Integer)
+        Dim binLoadFlag As Boolean = Judgement()
+        Dim binFirstFlg As Boolean = m_blnFirstFlg
+        Dim intCycles() As Integer = {1, 5, 10, 15, 30, 60}
+        Dim intRow As Integer
+        Dim strFileType As String = ""
+
+        ' 値の再計算を止めてから表示する
+        m_blnFirstFlg = True
+        Try
+            With gPageFile.Page(inPageNo - 1)
+                txtPg2_PageTitle.Text = .PageTitle
+                ckPg2_Effective.Checked = (.Enabled = 1)
+                ckPg2_AutomaticMaking.Checked = (.Auto = 1)
+                pnlPg2_Printed.Enabled = (.Auto = 1)
+                ckPg2_AutomaticPrint.Checked = (.Printed = 1)
+                ckPg2_PointIDVisible.Checked = (.IDDisplay = 1)
+                Select Case .ReportType
+                    Case 1 : opPg2_ReportTypeM.Checked = True
+                    Case 2 : opPg2_ReportTypeY.Checked = True
+                    Case 3 : opPg2_ReportTypeC.Checked = True
+                    Case Else : opPg2_ReportTypeD.Checked = True
+                End Select
+                pnlPg2_Cycle.Enabled = (.ReportType = 0 Or .ReportType = 3)
+                ckPg2_AutomaticPrint.Enabled = (.ReportType <> 3)
+                cmbPg2_ReportTypeD.Enabled = (.ReportType = 0)
+                cmbPg2_Cycle.SelectedIndex = Array.IndexOf(intCycles, .CsvCycle)
+                If m_intSelectmode = 4 Then
+                    cmbPg2_ReportTypeD.SelectedIndex = Array.IndexOf(New Integer() {15, 30, 60}, .ReportTypeD)
+                Else
+                    cmbPg2_ReportTypeD.SelectedIndex = Array.IndexOf(intCycles, .ReportTypeD)
+                End If
+                cmbPg2_Line1.SelectedIndex = IIf(Val(.FuncName1) < cmbPg2_Line1.Items.Count, Val(.FuncName1), -1)
+                cmbPg2_Line2.SelectedIndex = IIf(Val(.FuncName2) < cmbPg2_Line2.Items.Count, Val(.FuncName2), -1)
+                cmbPg2_Line3.SelectedIndex = IIf(Val(.FuncName3) < cmbPg2_Line3.Items.Count, Val(.FuncName3), -1)
+                cmbPg2_Line4.SelectedIndex = IIf(Val(.FuncName4) < cmbPg2_Line4.Items.Count, Val(.FuncName4), -1)
+                txtPg2_TemplatFileName.Text = .TempFilePath
+                txtPageSheetName.Text = .PageSheetName
+                numPg2_TitleRow.Value = .TitleRow
+                numPg2_TitleCol.Value = .TitleCol
+                numPg2_DateRow.Value = .TimeRow
+                numPg2_DateCol.Value = .TimeCol
+                ' データ部の行・列は0のとき空欄で表示する
+                If .DataRow = 0 Then
+                    numPg2_DataRow.Minimum = -1
+                    numPg2_DataRow.Value = 0
+                    numPg2_DataRow.Text = ""
+                Else
+                    numPg2_DataRow.Value = .DataRow
+                    numPg2_DataRow.Minimum = 1
+                End If
+                If .DataCol = 0 Then
+                    numPg2_DataCol.Minimum = -1
+                    numPg2_DataCol.Value = 0
+                    numPg2_DataCol.Text = ""
+                Else
+                    numPg2_DataCol.Value = .DataCol
+                    numPg2_DataCol.Minimum = 1
+                End If
+                numPg2_FindingRow.Value = .FindingRow
+                numPg2_FindingCol.Value = .FindingCol
+                numPg2_DateDataRow.Value = .DateDataRow
+                numPg2_DateDataCol.Value = .DateDataCOl
+                numPg2_CollectionDataRow.Value = .CollectionDataRow
+                numPg2_CollectionDataCol.Value = .CollectionDataCol
+                numPg2_StatisticsDataRow.Value = .StatisticsDataRow
+                numPg2_StatisticsDataCol.Value = .StatisticsDataCol
+
+                ' ポイント一覧
+                gridPg2_SelectPoint.Rows.Clear()
+                If .IsPointData() Then
+                    gridPg2_SelectPoint.RowCount = .PointCount
+                    For intRow = 0 To .PointCount - 1
+                        gridPg2_SelectPoint.Item(0, intRow).Value = .PointData(intRow).No
+                        If .PointData(intRow).No = 0 Then
+                            ' 行全体（TagNo=0）はグレーアウト
+                            For Each intCol As Integer In New Integer() {5, 6, 7, 8, 9, 10, 11}
+                                gridPg2_SelectPoint.Item(intCol, intRow).ReadOnly = True
+                                gridPg2_SelectPoint.Item(intCol, intRow).Style.BackColor = Color.LightGray
+                                gridPg2_SelectPoint.Item(intCol, intRow).Style.SelectionBackColor = Color.DarkGray
+                            Next
+                        Else
+                            gridPg2_SelectPoint.Item(5, intRow).Value = .PointData(intRow).Unit
+                            gridPg2_SelectPoint.Item(6, intRow).Value = .PointData(intRow).DecimalPoint
+                            gridPg2_SelectPoint.Item(7, intRow).Value = .PointData(intRow).Digit
+                            gridPg2_SelectPoint.Item(8, intRow).Value = CInt(Val(.PointData(intRow).Calculate))
+                            gridPg2_SelectPoint.Item(11, intRow).Value = .PointData(intRow).SumMove
+                        End If
+                        For Each r As DataRow In gDataTag.poDataTable.Select("TagNo = " & .PointData(intRow).No)
+                            gridPg2_SelectPoint.Item(1, intRow).Value = r.Item("TagName")
+                            gridPg2_SelectPoint.Item(2, intRow).Value = r.Item("TargetEquipment")
+                            gridPg2_SelectPoint.Item(4, intRow).Value = r.Item("TagID")
+                            If gEntryFile.SearchFileType(CStr(r.Item("TargetEquipment")), gEntryItem, strFileType) = 0 Then
+                                gridPg2_SelectPoint.Item(3, intRow).Value = strFileType
+                            End If
+                            If .PointData(intRow).No <> 0 Then
+                                Select Case r.Item("TagType")
+                                    Case clsDataManage_DataTag.enTagType.TagType_ConstValue
+                                        gridPg2_SelectPoint.Item(9, intRow).Value = r.Item("ConstValue")
+                                    Case clsDataManage_DataTag.enTagType.TagType_PresentValue, _
+                                         clsDataManage_DataTag.enTagType.TagType_DiffValue, _
+                                         clsDataManage_DataTag.enTagType.TagType_Demand
+                                        gridPg2_SelectPoint.Item(10, intRow).Value = r.Item("TargetEquipment")
+                                End Select
+                            End If
+                        Next
+                    Next
+                End If
+            End With
+        Catch ex As Exception
+            MessageBox.Show("ページレイアウト設定中にエラーが発生しました。" & vbNewLine & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+        ' 戻す
+        m_blnFirstFlg = binFirstFlg
+        m_FlagInitialize = binLoadFlag
+    End Sub
+
+    '********************************************************************************
+    '*  機能     : ページレイアウト保存処理
+    '*  返り値   : 成否(0 - 成功, 0以外 - 失敗)
+    '*  機能説明 : gPageFileをpagelayout.iniへ書き込む（モードでの分岐はSetPages内）
+    '********************************************************************************
+    Private Function mTabPage2_Save(ByVal inSelectMode As Integer) As Integer
+        mTabPage2_Save = gPageFile.SetPages(inSelectMode)
+        If mTabPage2_Save <> 0 Then
+            MessageBox.Show("保存処理中にエラーが発生しました。" & vbCrLf & _
+                            gPageFile.ErrMessage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Function
+#End Region
+
 #Region " 一覧作成 "
 #Region "作成"
     Private Function mCreateComboList_EquipmentName(ByVal inCmb As ComboBox) As Boolean

@@ -190,10 +190,10 @@ Partial Public Class frmTool
 		If ckPg2_AutomaticMaking.Checked = True Then
 			' Print options apply only to pages that are created automatically, so the print panel
 			' follows this box.
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).Auto() = 1
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).Auto = 1
 			pnlPg2_Printed.Enabled = True
 		Else
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).Auto() = 0
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).Auto = 0
 			pnlPg2_Printed.Enabled = False
 		End If
 		Call mChangedTagPagesText(1)
@@ -223,7 +223,7 @@ Partial Public Class frmTool
 		If numPg2_Page.Value = 0 Then Exit Sub
 
 		'帳票種類の設定
-		gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType() = 0
+		gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType = 0
 
 		Dim InDataRow As Integer
 		If numPg2_DataRow.Text <> "" Or numPg2_DataRow.Value <> 0 Then
@@ -259,6 +259,7 @@ Partial Public Class frmTool
 
 	Private Sub opPg2_ReportTypeM_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opPg2_ReportTypeM.CheckedChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
+		If opPg2_ReportTypeM.Checked = True Then gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType = 1
 		Dim InDataRow As Integer
 		If numPg2_DataRow.Text <> "" Or numPg2_DataRow.Value <> 0 Then
 			InDataRow = StatisticsDataRow(CInt(numPg2_DataRow.Value), InDataRow)
@@ -266,7 +267,6 @@ Partial Public Class frmTool
 				' Monthly and yearly reports use no collection cycle. Only daily and collection
 				' reports enable the cycle panel.
 				pnlPg2_Cycle.Enabled = False
-                gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType() = 1
 
 				If CStr(numPg2_DataRow.Value) = "" Or numPg2_DataRow.Value = 0 Then
 					numPg2_StatisticsDataRow.Value = StatisticsDataRow(1, numPg2_StatisticsDataRow.Value)
@@ -291,12 +291,12 @@ Partial Public Class frmTool
 
 	Private Sub opPg2_ReportTypeY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opPg2_ReportTypeY.CheckedChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
+		If opPg2_ReportTypeY.Checked = True Then gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType = 2
 		Dim InDataRow As Integer
 		If numPg2_DataRow.Text <> "" Or numPg2_DataRow.Value <> 0 Then
 			InDataRow = StatisticsDataRow(CInt(numPg2_DataRow.Value), InDataRow)
 			If opPg2_ReportTypeY.Checked = True Then
 				pnlPg2_Cycle.Enabled = False
-                gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType() = 2
 
 				If CStr(numPg2_DataRow.Value) = "" Or numPg2_DataRow.Value = 0 Then
 					numPg2_StatisticsDataRow.Value = StatisticsDataRow(1, numPg2_StatisticsDataRow.Value)
@@ -324,7 +324,7 @@ Partial Public Class frmTool
 		' For collection reports, automatic printing is switched off, and the cycle panel is
 		' enabled only while this option is checked.
 		If opPg2_ReportTypeC.Checked = True Then
-            gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType() = 3
+            gPageFile.Page(CInt(numPg2_Page.Value - 1)).ReportType = 3
 			pnlPg2_Cycle.Enabled = True
 			ckPg2_AutomaticPrint.Enabled = False
 		Else
@@ -349,19 +349,19 @@ Partial Public Class frmTool
 			' other index also stores 60.
 			Select Case cmbPg2_Cycle.SelectedIndex
 				Case 0
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 1
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 1
 				Case 1
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 5
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 5
 				Case 2
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 10
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 10
 				Case 3
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 15
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 15
 				Case 4
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 30
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 30
 				Case 5
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 60
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 60
 				Case Else
-					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle() = 60
+					gPageFile.Page(CInt(numPg2_Page.Value - 1)).CsvCycle = 60
 			End Select
 		End If
 		Call mChangedTagPagesText(1)
@@ -371,7 +371,7 @@ Partial Public Class frmTool
 		If numPg2_Page.Value = 0 Then Exit Sub
 		If cmbPg2_Line1.SelectedIndex <> -1 Then
 			' The list index is stored as text, for example the third entry is stored as "2".
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName1() = CStr(cmbPg2_Line1.SelectedIndex)
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName1 = CStr(cmbPg2_Line1.SelectedIndex)
 		End If
 		Call mChangedTagPagesText(1)
 	End Sub
@@ -379,7 +379,7 @@ Partial Public Class frmTool
 	Private Sub cmbPg2_Line2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPg2_Line2.SelectedIndexChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
 		If cmbPg2_Line2.SelectedIndex <> -1 Then
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName2() = CStr(cmbPg2_Line2.SelectedIndex)
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName2 = CStr(cmbPg2_Line2.SelectedIndex)
 		End If
 		Call mChangedTagPagesText(1)
 	End Sub
@@ -387,7 +387,7 @@ Partial Public Class frmTool
 	Private Sub cmbPg2_Line3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPg2_Line3.SelectedIndexChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
 		If cmbPg2_Line3.SelectedIndex <> -1 Then
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName3() = CStr(cmbPg2_Line3.SelectedIndex)
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName3 = CStr(cmbPg2_Line3.SelectedIndex)
 		End If
 		Call mChangedTagPagesText(1)
 	End Sub
@@ -395,7 +395,7 @@ Partial Public Class frmTool
 	Private Sub cmbPg2_Line4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPg2_Line4.SelectedIndexChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
 		If cmbPg2_Line4.SelectedIndex <> -1 Then
-			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName4() = CStr(cmbPg2_Line4.SelectedIndex)
+			gPageFile.Page(CInt(numPg2_Page.Value - 1)).FuncName4 = CStr(cmbPg2_Line4.SelectedIndex)
 		End If
 		Call mChangedTagPagesText(1)
 	End Sub
@@ -403,7 +403,7 @@ Partial Public Class frmTool
 	Private Sub txtPg2_TemplatFileName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPg2_TemplatFileName.TextChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
 		' The path is written on every change, including each typed character.
-		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TempFilePath() = txtPg2_TemplatFileName.Text
+		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TempFilePath = txtPg2_TemplatFileName.Text
 		Call mChangedTagPagesText(1)
 	End Sub
 
@@ -425,7 +425,7 @@ Partial Public Class frmTool
 
 	Private Sub numPg2_TitleRow_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numPg2_TitleRow.ValueChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
-		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TitleRow() = CInt(numPg2_TitleRow.Value)
+		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TitleRow = CInt(numPg2_TitleRow.Value)
 		Call mChangedTagPagesText(1)
 	End Sub
 
@@ -440,7 +440,7 @@ Partial Public Class frmTool
 
 	Private Sub numPg2_TitleCol_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numPg2_TitleCol.ValueChanged
 		If numPg2_Page.Value = 0 Then Exit Sub
-		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TitleCol() = CInt(numPg2_TitleCol.Value)
+		gPageFile.Page(CInt(numPg2_Page.Value - 1)).TitleCol = CInt(numPg2_TitleCol.Value)
 		Call mChangedTagPagesText(1)
 	End Sub
 

@@ -417,6 +417,24 @@ Partial Public Class frmTool
     End Sub
 #End Region
 
+#Region "CellMouseDown"
+    ''' <summary>
+    ''' ドラッグ開始位置と選択行を保持
+    ''' </summary>
+    Private Sub DataGridDrag_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridDrag.CellMouseDown
+        Dim m_Grid As DataGridView = CType(sender, DataGridView)
+        Dim rect As Rectangle
+
+        If e.Button = MouseButtons.Left AndAlso e.RowIndex >= 0 Then
+            ' e.X and e.Y are relative to the cell; MouseMove compares grid-relative points.
+            rect = m_Grid.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+            mMousePoint = New Point(rect.X + e.X, rect.Y + e.Y)
+            mRows = m_Grid.SelectedRows
+            mDrag = True
+        End If
+    End Sub
+#End Region
+
 #Region "MouseUp"
     Private Sub DataGridDrag_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridDrag.MouseUp
         mMousePoint = Point.Empty '値クリア
@@ -667,7 +685,7 @@ Partial Public Class frmTool
 
             ' The formula type is offered only when m_blnOperationFlag is set.
             If m_blnOperationFlag = True Then
-                myList.Add(New stcCmbList("演算式", clsDataManage_DataTag.enTagType.TagType_Operation))    '2008.11.27 追加
+                myList.Add(New stcCmbList("演算式", clsDataManage_DataTag.enTagType.TagType_Calculate))    '2008.11.27 追加
             End If
 
             inCmb.DataSource = myList
