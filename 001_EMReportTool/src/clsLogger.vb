@@ -70,12 +70,12 @@ Public Class clsLogger
     '------------------------------------------------------------------------------------------------
     Private Declare Function GetPrivateProfileString Lib "Kernel32.dll" _
            Alias "GetPrivateProfileStringA" _
-           (ByVal lpAppName As String, _
-            ByVal lpKeyName As String, _
-            ByVal lpDefault As String, _
+           (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpAppName As String, _
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpKeyName As String, _
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpDefault As String, _
             ByVal lpReturnedString As String, _
             ByVal lnSize As Integer, _
-            ByVal lpFileName As String) As Integer
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpFileName As String) As Integer
     '------------------------------------------------------------------------------------------------
     'INIファイル書き込み
     '処理概要：
@@ -88,10 +88,10 @@ Public Class clsLogger
     '------------------------------------------------------------------------------------------------
     Private Declare Function WritePrivateProfileString Lib "Kernel32.dll" _
            Alias "WritePrivateProfileStringA" _
-           (ByVal lpAppName As String, _
-            ByVal lpKeyName As String, _
-            ByVal lpString As String, _
-            ByVal lpFileName As String) As Integer
+           (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpAppName As String, _
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpKeyName As String, _
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpString As String, _
+            <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpFileName As String) As Integer
 
     'Windows 9x/Meで異常終了の対処
     Public mblnProFlag As Boolean = False

@@ -12,20 +12,20 @@ Public Class clsProFile
     ''' </summary>
     Private Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" _
         Alias "WritePrivateProfileStringA" ( _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpAppName As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpKeyName As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpString As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpFileName As String) _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpAppName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) _
         As Integer
 
     Private Declare Function GetPrivateProfileString Lib "KERNEL32.DLL" _
         Alias "GetPrivateProfileStringA" ( _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpAppName As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpKeyName As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpDefault As String, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpReturnedString As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpAppName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpDefault As String, _
+        <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpReturnedString As String, _
         ByVal nSize As Integer, _
-        <MarshalAs(UnmanagedType.VBByRefStr)> ByVal lpFileName As String) _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) _
         As Integer
 
     Private Const cnBufferSize As Integer = 4096

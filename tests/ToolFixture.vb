@@ -1,0 +1,66 @@
+Imports EMReport_Tool
+
+''' <summary>
+''' 001's start as basMain.Main makes it, and its main window as frmTool_Load fills it after the
+''' licence check. That check refuses on every machine without the dongle (and ends the process),
+''' so the window is created and filled without running Load, as if a key for mode 2 with
+''' three tags and two transfer stations had been read.
+''' </summary>
+Friend Module ToolFixture
+    Friend Const TagCount As Integer = 3
+
+    Friend Const FileTypeIni As String =
+        "[CSV1]" & vbCrLf & "Machinery_name=WebDLBOX_SETTING" & vbCrLf & "File_name_format=nippou(yyyymmdd_%).csv" & vbCrLf &
+        "ID_Gyou_number=2" & vbCrLf & "Date_Retsu_number=1" & vbCrLf & "Date_format=yyyy/mm/dd,HH:MM:SS" & vbCrLf &
+        "Data_Origin_Gyou_number=8" & vbCrLf & "Data_Origin_Retsu_number=3" & vbCrLf &
+        "[CSV2]" & vbCrLf & "Machinery_name=LOGGER_B" & vbCrLf & "File_name_format=b%.csv" & vbCrLf &
+        "ID_Gyou_number=1" & vbCrLf & "Date_Retsu_number=2" & vbCrLf & "Date_format=yyyy/mm/dd" & vbCrLf &
+        "Data_Origin_Gyou_number=3" & vbCrLf & "Data_Origin_Retsu_number=4" & vbCrLf
+
+    ''' <summary>The shipped files and a FileType.ini, loaded through the calls that Main makes.</summary>
+    Friend Sub LoadToolData()
+        ShipData("001_EMReportTool", "logger.ini", "pagelayout.ini", "PointEntry.ini", "Calculate.ini", "FileEntry.ini")
+        File.WriteAllText(Path.Combine(BinDir, "FileType.ini"), FileTypeIni)
+        gLogger = New clsLogger()
+        Assert.Equal(0, gLogger.GetValues())
+        gPageFile = New clsPages()
+        Assert.Equal(0, gPageFile.GetPages())
+        gDataTag = New clsDataManage_DataTag
+        gDataTag.psPath = Application.StartupPath
+        gDataTag.Read()
+        gFileType = New clsFileType()
+        Assert.Equal(0, gFileType.GetValues())
+        gEntryFile = New clsEntry()
+        Assert.Equal(0, gEntryFile.GetValues(gEntryItem))
+    End Sub
+
+    ''' <summary>frmTool with its tabs filled by the same calls that frmTool_Load makes after the key check.</summary>
+    Friend Function OpenTool() As frmTool
+        LoadToolData()
+        Dim f As New frmTool()
+        SetPrivate(f, "m_intSelectmode", 2)
+        SetPrivate(f, "m_binFTPEnabled", True)
+        f.m_intSelectModeTAG = TagCount
+        SetPrivate(f, "m_intFTPPoint", 2)
+        CallPrivate(f, "subSelectVersion")
+        For Each sCycle As String In CType(GetPrivate(f, "m_strDailyReportCycle"), String())
+            f.cmbPg2_ReportTypeD.Items.Add(sCycle)
+        Next
+        f.cmbPg2_ReportTypeD.SelectedIndex = f.cmbPg2_ReportTypeD.Items.Count - 1
+        CallPrivate(f, "mTabPage2_SetMasterPoint")
+        CallPrivate(f, "mTabPage3_Initialize")
+        CallPrivate(f, "mTabPage1_Setting")
+        SetPrivate(f, "m_FlagInitialize", False)
+        CallPrivate(f, "mCreateComboList_Calculate", f.gridPg2_SelectPoint.Columns(8))
+        CallPrivate(f, "mCreateComboList_SUM", f.gridPg2_SelectPoint.Columns(11))
+        CallPrivate(f, "ComboBoxChange")
+        SetPrivate(f, "m_blnFirstFlg", False)
+        Return f
+    End Function
+
+    ''' <summary>Shows the page tab on the given page, as choosing the tab and the page does.</summary>
+    Friend Sub ShowPage(ByVal f As frmTool, ByVal pageNo As Integer)
+        f.numPg2_Page.Value = pageNo
+        CallPrivate(f, "numPg2_Page_ValueChanged", f.numPg2_Page, EventArgs.Empty)
+    End Sub
+End Module
