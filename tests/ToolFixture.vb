@@ -64,3 +64,32 @@ Friend Module ToolFixture
         CallPrivate(f, "numPg2_Page_ValueChanged", f.numPg2_Page, EventArgs.Empty)
     End Sub
 End Module
+
+Friend Module PageFixture
+    ''' <summary>A month page with two points (tags 1 and 3) that the page tests put on page 2.</summary>
+    Friend Const MonthPage As String = "page=2,1,1,1,Monthly,1,1,60,2,3,0,0,Month.xlsx,2,3,4,5,6,7,6,8,9,7,9,8,40,8,60,月報,2,1,kWh,2,1,3,-2,3,m3,0,10,0,1"
+
+    ''' <summary>pagelayout.ini as shipped, with the given page lines in place of the blank ones.</summary>
+    Friend Sub WritePages(ByVal ParamArray pageLines() As String)
+        Dim lines As New List(Of String) From {"[PAGE]"}
+        For n As Integer = 1 To 100
+            Dim sOwn As String = pageLines.FirstOrDefault(Function(l) l.StartsWith("page=" & n & ","))
+            lines.Add(If(sOwn, "page=" & n & ",0,0,0,,0,0,60,0,0,0,0,,1,1,1,1,1,1,1,2,4,1,4,2,28,2,60,,0"))
+        Next
+        File.WriteAllLines(Path.Combine(BinDir, "pagelayout.ini"), lines, Text.Encoding.GetEncoding("Shift-JIS"))
+    End Sub
+
+    ''' <summary>The tool opened on its page tab at the given page, with MonthPage as page 2.</summary>
+    Friend Function OpenPageTab(ByVal pageNo As Integer, ByVal ParamArray pageLines() As String) As frmTool
+        Dim f As frmTool = OpenTool()
+        WritePages(If(pageLines.Length = 0, {MonthPage}, pageLines))
+        Assert.Equal(0, gPageFile.GetPages())
+        f.TabControl1.SelectedIndex = 1
+        ShowPage(f, pageNo)
+        Return f
+    End Function
+
+    Friend Function GridColumn(ByVal f As frmTool, ByVal col As Integer) As String()
+        Return f.gridPg2_SelectPoint.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray()
+    End Function
+End Module
