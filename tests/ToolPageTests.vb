@@ -17,7 +17,7 @@ Public Class ToolPageTests
             Assert.Equal({"kWh", "m3"}, GridColumn(f, 5))
             Assert.Equal({"3", "0"}, GridColumn(f, 8))
             Assert.Equal({"-2", "1"}, GridColumn(f, 11))
-            Assert.Equal({"", "10"}, GridColumn(f, 9))
+            Assert.Equal({Nothing, "10"}, GridColumn(f, 9))
         End Using
     End Sub
 
