@@ -73,7 +73,8 @@ Friend Module PageFixture
     Friend Sub WritePages(ByVal ParamArray pageLines() As String)
         Dim lines As New List(Of String) From {"[PAGE]"}
         For n As Integer = 1 To 100
-            Dim sOwn As String = pageLines.FirstOrDefault(Function(l) l.StartsWith("page=" & n & ","))
+            Dim sHead As String = "page=" & n & ","
+            Dim sOwn As String = pageLines.FirstOrDefault(Function(l) l.StartsWith(sHead))
             lines.Add(If(sOwn, "page=" & n & ",0,0,0,,0,0,60,0,0,0,0,,1,1,1,1,1,1,1,2,4,1,4,2,28,2,60,,0"))
         Next
         File.WriteAllLines(Path.Combine(BinDir, "pagelayout.ini"), lines, Text.Encoding.GetEncoding("Shift-JIS"))

@@ -4,37 +4,37 @@ Module basBackup
     ''' the optional libraries there. A missing program makes File.Copy throw, and nothing here
     ''' catches it.
     ''' </summary>
-    Public Function exeBackup(ByVal lResult As Long, ByVal sTargetPath As String, ByVal sBackupPath As String) As Long
+    Public Function exeBackup(ByRef lResult As Long, ByVal sTargetPath As String, ByVal sBackupPath As String) As Long
 
         '実行ファイルのバックアップ
-        System.IO.File.Copy(sTargetPath & "EMREPORT_Auto.exe", sBackupPath & "EXE\ " & "EMREPORT_Auto.exe", True)
+        System.IO.File.Copy(sTargetPath & "EMREPORT_Auto.exe", sBackupPath & "EXE\" & "EMREPORT_Auto.exe", True)
         ' Success is judged only by the backup file existing afterwards, so a backup left from an
         ' earlier run also passes this check.
-        If System.IO.File.Exists(sBackupPath & "EXE\ " & "EMREPORT_Auto.exe") = False Then
+        If System.IO.File.Exists(sBackupPath & "EXE\" & "EMREPORT_Auto.exe") = False Then
             frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "EMREPORT_Auto.exeのバックアップに失敗しました")
             lResult = -1
         End If
 
-        System.IO.File.Copy(sTargetPath & "EMREPORT_Tool.exe", sBackupPath & "EXE\ " & "EMREPORT_Tool.exe", True)
-        If System.IO.File.Exists(sBackupPath & "EXE\ " & "EMREPORT_Tool.exe") = False Then
+        System.IO.File.Copy(sTargetPath & "EMREPORT_Tool.exe", sBackupPath & "EXE\" & "EMREPORT_Tool.exe", True)
+        If System.IO.File.Exists(sBackupPath & "EXE\" & "EMREPORT_Tool.exe") = False Then
             frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "EMREPORT_Tool.exeのバックアップに失敗しました")
             lResult = -1
         End If
 
-        System.IO.File.Copy(sTargetPath & "EMReport.exe", sBackupPath & "EXE\ " & "EMReport.exe", True)
-        If System.IO.File.Exists(sBackupPath & "EXE\ " & "EMReport.exe") = False Then
+        System.IO.File.Copy(sTargetPath & "EMReport.exe", sBackupPath & "EXE\" & "EMReport.exe", True)
+        If System.IO.File.Exists(sBackupPath & "EXE\" & "EMReport.exe") = False Then
             frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "EMReport.exeのバックアップに失敗しました")
             lResult = -1
         End If
 
-        System.IO.File.Copy(sTargetPath & "EMREPORT_Edit.exe", sBackupPath & "EXE\ " & "EMREPORT_Edit.exe", True)
-        If System.IO.File.Exists(sBackupPath & "EXE\ " & "EMREPORT_Edit.exe") = False Then
+        System.IO.File.Copy(sTargetPath & "EMREPORT_Edit.exe", sBackupPath & "EXE\" & "EMREPORT_Edit.exe", True)
+        If System.IO.File.Exists(sBackupPath & "EXE\" & "EMREPORT_Edit.exe") = False Then
             frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "EMREPORT_Edit.exeのバックアップに失敗しました")
             lResult = -1
         End If
 
-        System.IO.File.Copy(sTargetPath & "EMReport_Task.exe", sBackupPath & "EXE\ " & "EMReport_Task.exe", True)
-        If System.IO.File.Exists(sBackupPath & "EXE\ " & "EMReport_Task.exe") = False Then
+        System.IO.File.Copy(sTargetPath & "EMReport_Task.exe", sBackupPath & "EXE\" & "EMReport_Task.exe", True)
+        If System.IO.File.Exists(sBackupPath & "EXE\" & "EMReport_Task.exe") = False Then
             frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "EMReport_Task.exeのバックアップに失敗しました")
             lResult = -1
         End If
@@ -44,8 +44,8 @@ Module basBackup
         ' the same file.
         If System.IO.File.Exists(sTargetPath & "hasp_net_windows.dll") = True Then
             'システムのバックアップ
-            System.IO.File.Copy(sTargetPath & "hasp_net_windows.DLL", sBackupPath & "EXE\ " & "hasp_net_windows.DLL", True)
-            If System.IO.File.Exists(sBackupPath & "EXE\ " & "hasp_net_windows.DLL") = False Then
+            System.IO.File.Copy(sTargetPath & "hasp_net_windows.DLL", sBackupPath & "EXE\" & "hasp_net_windows.DLL", True)
+            If System.IO.File.Exists(sBackupPath & "EXE\" & "hasp_net_windows.DLL") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "hasp_net_windows.DLLのバックアップに失敗しました")
                 lResult = -1
             Else
@@ -56,8 +56,8 @@ Module basBackup
         End If
         '古いハスピードライバの削除
         If System.IO.File.Exists(sTargetPath & "hasp_windows_70513.dll") = True Then
-            System.IO.File.Copy(sTargetPath & "hasp_windows_70513.dll", sBackupPath & "EXE\ " & "hasp_windows_70513.dll", True)
-            If System.IO.File.Exists(sBackupPath & "EXE\ " & "hasp_windows_70513.dll") = False Then
+            System.IO.File.Copy(sTargetPath & "hasp_windows_70513.dll", sBackupPath & "EXE\" & "hasp_windows_70513.dll", True)
+            If System.IO.File.Exists(sBackupPath & "EXE\" & "hasp_windows_70513.dll") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "hasp_windows_70513.dllのバックアップに失敗しました")
                 lResult = -1
             Else
@@ -68,8 +68,8 @@ Module basBackup
 
         'ハスプライセンス認証ファイルバックアップ
         If (System.IO.File.Exists(sTargetPath & "haspdnert.dll") = True) Then
-            System.IO.File.Copy(sTargetPath & "haspdnert.dll", sBackupPath & "EXE\ " & "haspdnert.dll", True)
-            If System.IO.File.Exists(sBackupPath & "EXE\ " & "haspdnert.dll") = False Then
+            System.IO.File.Copy(sTargetPath & "haspdnert.dll", sBackupPath & "EXE\" & "haspdnert.dll", True)
+            If System.IO.File.Exists(sBackupPath & "EXE\" & "haspdnert.dll") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "haspdnert.dllのバックアップに失敗しました")
                 lResult = -1
             Else
@@ -78,8 +78,8 @@ Module basBackup
         End If
 
         If (System.IO.File.Exists(sTargetPath & "haspdnert_x64.dll") = True) Then
-            System.IO.File.Copy(sTargetPath & "haspdnert_x64.dll", sBackupPath & "EXE\ " & "haspdnert_x64.dll", True)
-            If System.IO.File.Exists(sBackupPath & "EXE\ " & "haspdnert_x64.dll") = False Then
+            System.IO.File.Copy(sTargetPath & "haspdnert_x64.dll", sBackupPath & "EXE\" & "haspdnert_x64.dll", True)
+            If System.IO.File.Exists(sBackupPath & "EXE\" & "haspdnert_x64.dll") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "haspdnert_x64.dllのバックアップに失敗しました")
                 lResult = -1
             Else
@@ -88,8 +88,8 @@ Module basBackup
         End If
 
         If (System.IO.File.Exists(sTargetPath & "office.dll") = True) Then
-            System.IO.File.Copy(sTargetPath & "office.dll", sBackupPath & "EXE\ " & "office.dll", True)
-            If System.IO.File.Exists(sBackupPath & "EXE\ " & "office.dll") = False Then
+            System.IO.File.Copy(sTargetPath & "office.dll", sBackupPath & "EXE\" & "office.dll", True)
+            If System.IO.File.Exists(sBackupPath & "EXE\" & "office.dll") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "office.dllのバックアップに失敗しました")
                 lResult = -1
             Else

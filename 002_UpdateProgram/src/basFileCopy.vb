@@ -5,7 +5,7 @@ Module basFileCopy
     ''' Copies the new programs, manual and libraries from sFilePath into sTargetPath, overwriting.
     ''' Both paths must end with a backslash, because file names are appended directly.
     ''' </summary>
-    Public Function mainProcEXE(ByVal lResult As Long, ByVal sTargetPath As String, ByVal sFilePath As String, ByVal sTargetVersion As String) As Long
+    Public Function mainProcEXE(ByRef lResult As Long, ByVal sTargetPath As String, ByVal sFilePath As String, ByVal sTargetVersion As String) As Long
         ' The first failing copy jumps to Catch: files already copied stay replaced and the later
         ' ones are not copied.
         Try
@@ -46,7 +46,7 @@ Module basFileCopy
     ''' Checks the settings files, then backs them up into the INI folder only when all four
     ''' required ones exist.
     ''' </summary>
-    Public Function mainProcINI(ByVal bErrFLG As Boolean, ByVal sInstallPathValue As String, ByVal sBackupFolder As String) As Long
+    Public Function mainProcINI(ByRef bErrFLG As Boolean, ByVal sInstallPathValue As String, ByVal sBackupFolder As String) As Long
         ' The passed-in flag is ignored; checking starts from no error.
         bErrFLG = False
 
