@@ -19,7 +19,8 @@ Friend Module ToolFixture
 
     ''' <summary>The shipped files and a FileType.ini, loaded through the calls that Main makes.</summary>
     Friend Sub LoadToolData()
-        ShipData("001_EMReportTool", "logger.ini", "pagelayout.ini", "PointEntry.ini", "Calculate.ini", "FileEntry.ini")
+        ShipData("001_EMReportTool", "logger.ini", "pagelayout.ini", "PointEntry.ini", "Calculate.ini", "FileEntry.ini",
+                 "Day_Template.xlsx", "Month_Template.xlsx", "Year_Template.xlsx")
         File.WriteAllText(Path.Combine(BinDir, "FileType.ini"), FileTypeIni)
         gLogger = New clsLogger()
         Assert.Equal(0, gLogger.GetValues())

@@ -9,7 +9,7 @@ Public Class ToolStartTests
         Assert.Equal(100, gPageFile.Page.Length)
         Assert.Equal({"T1", "", "C1", "BlankTag"}, gDataTag.poDataTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TagID"))).ToArray())
         Assert.Equal("FILE1", gEntryItem(0, 1))
-        Assert.Equal("Day_Template.xls", gLogger.DayTemplate)
+        Assert.Equal("Day_Template.xlsx", gLogger.DayTemplate)
     End Sub
 
     <Fact>
