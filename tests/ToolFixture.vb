@@ -68,7 +68,7 @@ End Module
 
 Friend Module PageFixture
     ''' <summary>A month page with two points (tags 1 and 3) that the page tests put on page 2.</summary>
-    Friend Const MonthPage As String = "page=2,1,1,1,Monthly,1,1,60,2,3,0,0,Month.xlsx,2,3,4,5,6,7,6,8,9,7,9,8,40,8,60,月報,2,1,kWh,2,1,3,-2,3,m3,0,10,0,1"
+    Friend Const MonthPage As String = "page=2,1,1,1,Monthly,1,1,60,2,3,0,0,Month_Template.xlsx,2,3,4,5,6,7,6,8,9,7,9,8,40,8,60,月報,2,1,kWh,2,1,3,-2,3,m3,0,10,0,1"
 
     ''' <summary>pagelayout.ini as shipped, with the given page lines in place of the blank ones.</summary>
     Friend Sub WritePages(ByVal ParamArray pageLines() As String)

@@ -22,7 +22,7 @@ Partial Public Class frmTool
         Dim intIndex As Integer
         ''プロットグリッドに１行も存在しない場合
         If (m_intRow = -1) Then
-            For i = 0 To gridPg2_SelectPoint.RowCount
+            For i = 0 To gridPg2_SelectPoint.RowCount - 1
                 If gridPg2_SelectPoint.Rows(i).Selected = True Then
                     ' If no row is selected, intIndex stays 0, so the first row receives the
                     ' value.
@@ -77,6 +77,9 @@ Partial Public Class frmTool
             If rdPg2_SumMove17.Checked = True Then gridPg2_SelectPoint.Item(11, m_intRow).Value = -8
             If rdPg2_SumMove18.Checked = True Then gridPg2_SelectPoint.Item(11, m_intRow).Value = -9
         End If
+        ' The page data follows the grid, as the grid's own edits do.
+        gPageFile.Page(CInt(numPg2_Page.Value - 1)).PointData(IIf(m_intRow = -1, intIndex, m_intRow)).SumMove = gridPg2_SelectPoint.Item(11, IIf(m_intRow = -1, intIndex, m_intRow)).Value
+        Call mChangedTagPagesText(1)
 
         '全てのラジオボタンをFalseにする///////////////////////////////////////////////////////////////////////////////
         rdPg2_SumMove00.Checked = False

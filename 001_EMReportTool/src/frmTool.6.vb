@@ -215,7 +215,7 @@ Partial Public Class frmTool
                     'シート名の重複チェック
                     If .Page(inPageNo).PageSheetName <> "" _
                         AndAlso gPageFile.Page(mLoop1).PageNo <> .Page(inPageNo).PageNo _
-                        AndAlso gPageFile.Page(mLoop1).ReportType = gPageFile.Page(numPg2_Page.Value - 1).ReportType _
+                        AndAlso gPageFile.Page(mLoop1).ReportType = .Page(inPageNo).ReportType _
                         AndAlso gPageFile.Page(mLoop1).PageSheetName = .Page(inPageNo).PageSheetName Then
                         MessageBox.Show("ページ=" & Format(inPageNo + 1, "") & "" & _
                                         "：指定したシート名は既に存在しています。" & _

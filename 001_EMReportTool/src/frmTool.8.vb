@@ -32,7 +32,10 @@ Partial Public Class frmTool
             intCount = 0
             intLimitNumber = 500
 
+            ' Rows are followed by reference: each move within one grid shifts the rows after it.
+            Dim oMoveRows() As DataGridViewRow = mSelectedIndex.Select(Function(x) mGrid.Rows(x)).ToArray()
             For i = 0 To UBound(mSelectedIndex)
+                Dim intRow As Integer = oMoveRows(i).Index
 
                 'ページに表示可能タグ数より多い場合
                 If m_blnLine = False AndAlso m_Grid.RowCount >= intLimitNumber Then
@@ -54,20 +57,20 @@ Partial Public Class frmTool
                 ' the source row is removed before the insert.
                 ReDim ary_Temp(mGrid.ColumnCount - 1)     'ドロップする行の一時保存用配列
                 For intRowCount = 0 To mGrid.ColumnCount - 1
-                    ary_Temp(intRowCount) = mGrid.Rows(mSelectedIndex(i)).Cells(intRowCount).Value
+                    ary_Temp(intRowCount) = mGrid.Rows(intRow).Cells(intRowCount).Value
                 Next
 
                 '移動元のグリッドが選択されたグリッドと同じか確認。コピーでも同じグリッド間の場合は削除
                 If m_Grid.Name = mGrid.Name Then
                     ' Dropping onto the same grid is a move, so the source row goes. From another
                     ' grid the source row stays and the drop is a copy.
-                    mGrid.Rows.RemoveAt(mSelectedIndex(i))
+                    mGrid.Rows.RemoveAt(intRow)
                 End If
                 'コピー
                 If mInsertIndex = -1 Then
                     '画面外にドロップされた場合はグリッドの最後に追加する
                     m_Grid.Rows.Add(ary_Temp)
-                ElseIf mInsertIndex > mSelectedIndex(i) Then
+                ElseIf mInsertIndex > intRow Then
                     'ドロップ先が選択行より大きい場合は選択行が下へ移動する為１を減じる
                     mInsertIndex = mInsertIndex - 1
                     m_Grid.Rows.Insert(mInsertIndex + intCount, ary_Temp)
@@ -558,7 +561,7 @@ Partial Public Class frmTool
             'タイプにより行数の調節をします。
             Select Case gPageFile.Page(inIndex).ReportType
                 Case 0       '日報
-                    m_intDataY = m_intStartY + m_intDataY + StatisticsDataRow(0, m_intStatRow)
+                    m_intDataY = m_intStartY + m_intDataY + StatisticsDataRowCheck(inIndex, gPageFile, m_intStatRow) - gPageFile.Page(inIndex).DataRow
 
                 Case 1     '月報
                     ' e.g. a data start row of 5 with two function names on a monthly report gives

@@ -790,6 +790,9 @@ Partial Public Class frmTool
             End If
 
         End If
+        ' The page data follows the grid, as the grid's own edits do.
+        gPageFile.Page(CInt(numPg2_Page.Value - 1)).PointData(IIf(m_intRow = -1, intJ, m_intRow)).Calculate = gridPg2_SelectPoint.Item(8, IIf(m_intRow = -1, intJ, m_intRow)).Value
+        Call mChangedTagPagesText(1)
 
         ' Clearing every option lets the same option be chosen again for the next row, since
         ' clicking an already checked button raises no CheckedChanged. Clearing the checked button
