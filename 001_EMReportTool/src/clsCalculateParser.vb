@@ -222,7 +222,7 @@ Public Class clsCalculateParser
     Private Sub mMakeRefTag(ByVal inTargetTagNo As Integer)
         Dim blnIsRefTag As Boolean
 
-        For Each r As DataRowView In New DataView(Me.moTagList, "[TagNo] <> " & inTargetTagNo.ToString & " And [TagType] = " & clsDataManage_DataTag.enTagType.TagType_None, "", DataViewRowState.CurrentRows)
+        For Each r As DataRowView In New DataView(Me.moTagList, "[TagNo] <> " & inTargetTagNo.ToString & " And [TagType] = " & clsDataManage_DataTag.enTagType.TagType_Calculate, "", DataViewRowState.CurrentRows)
             blnIsRefTag = mIsRefTag(inTargetTagNo, r)
             If blnIsRefTag Then
                 mAddRefTag(CType(r.Item(csFieldName_TagNo), Integer))

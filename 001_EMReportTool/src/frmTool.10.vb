@@ -436,6 +436,9 @@ Partial Public Class frmTool
         w_TagNoFilter &= m_intSelectModeTAG.ToString
         ' The grid is bound through a DataView, so edits in the grid change gDataTag.poDataTable
         ' itself.
+        ' Columns are generated on every binding: Mono drops the generated columns when the source
+        ' changes while AutoGenerateColumns is False, and the settings below are applied again.
+        inGrid.AutoGenerateColumns = True
         gridPg3_NewPointList.DataSource = New DataView(gDataTag.poDataTable, w_TagNoFilter, "", DataViewRowState.CurrentRows)
 
 

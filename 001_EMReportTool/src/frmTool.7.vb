@@ -76,7 +76,6 @@ Partial Public Class frmTool
         Dim mForColumnsArray As DataRow
         Dim GetTagRows As DataRow()
         Dim DeletedTagNo As Integer             '開始行を保存
-        Dim dset As DataView
 
 
         '削除時確認ダイアログ
@@ -151,14 +150,8 @@ Partial Public Class frmTool
                 End If
             Next
 
-            '画面再表示
-            Dim DispFilterString As String
-            ' Shows only rows with TagNo up to m_intSelectModeTAG, e.g. a value of 2 gives
-            ' "[TagNo] <= 2".
-            DispFilterString = "[" & "TagNo" & "] <= "
-            DispFilterString = DispFilterString & m_intSelectModeTAG.ToString
-            dset = New DataView(m_PointTagEntry, DispFilterString, "", DataViewRowState.CurrentRows)
-            Me.gridPg3_NewPointList.DataSource = dset
+            '画面再表示（TagNo <= m_intSelectModeTAG のタグを再バインド）
+            mDataTag_InitDataTag(Me.gridPg3_NewPointList)
             '空欄設定のタグと並列するタグNo表示値をTagIDの値で再設定
             '【タグID空欄タグ再表示】
             For Each gRow In Me.gridPg3_NewPointList.Rows
