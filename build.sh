@@ -9,4 +9,4 @@ dotnet build EMReport.slnx
 packages="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')"
 cp -n "$packages"/xunit.runner.console/2.9.3/tools/net48/xunit.* bin/tests/
 cd bin/tests
-MONO_REGISTRY_PATH="$(mktemp -d)" MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -appdomains denied -parallel none
+MONO_REGISTRY_PATH="$(mktemp -d)" MONO_IOMAP=all timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -appdomains denied -parallel none

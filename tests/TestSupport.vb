@@ -76,3 +76,27 @@ Friend Class MessageBoxAnswers
         mTimer.Dispose()
     End Sub
 End Class
+
+''' <summary>Acts once on the first visible form of type T: a modal dialog that the code opens.</summary>
+Friend Class FormDriver(Of T As Form)
+    Implements IDisposable
+
+    Private ReadOnly mAction As Action(Of T)
+    Private WithEvents mTimer As New Timer With {.Interval = 20}
+
+    Public Sub New(ByVal action As Action(Of T))
+        mAction = action
+        mTimer.Start()
+    End Sub
+
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+        If f Is Nothing Then Exit Sub
+        mTimer.Stop()
+        mAction(f)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
+End Class

@@ -429,6 +429,7 @@ Public Class clsDataManage_DataTag
         Dim sr As IO.StreamWriter
 
         sr = New System.IO.StreamWriter(GetFileName_PointEntry(), False, System.Text.Encoding.Default)
+        sr.NewLine = vbCrLf         'Windowsと同じ改行（clsPointsはCRLFで分割する）
         sr.WriteLine("[POINT]")
 
         Dim drv As DataRowView
@@ -1315,6 +1316,7 @@ Public Class clsDataManage_DataTag
 
         ' The blank point line is appended to the end of the file; the existing content is kept.
         sr = New System.IO.StreamWriter(GetFileName_PointEntry(), True, System.Text.Encoding.Default)
+        sr.NewLine = vbCrLf         'Windowsと同じ改行（clsPointsはCRLFで分割する）
 
         sWork = "BlankTag"
 

@@ -269,6 +269,8 @@ Public Class clsEntry : Implements IDisposable
 
         Try
             midway = New IO.StreamWriter(strFilePath, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            ' The read splits on CRLF, which is also the line end off Windows.
+            midway.NewLine = vbCrLf
             ' Written as is with no line break added, relying on the trailing break kept by the
             ' read.
             midway.Write(m_Comment)

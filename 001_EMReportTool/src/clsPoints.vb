@@ -21,12 +21,13 @@ Public Class clsPoints
     ''' This is the highest row index, not a count: 2000 gives 2001 rows.
     ''' </summary>
     Private ROW_POINT As Integer = 2000
-    Private Const POINTFILENAME = "Pointentry.ini"
+    Private Const POINTFILENAME = "PointEntry.ini"
 
     '初期値
     Private m_ErrNumber As Integer
     Private m_ErrMessage As String
     Private m_Comment As String
+    Private m_Tail As String        '件数外の最終行（BlankTag）
 
     Public ReadOnly Property ErrNumber() As Integer
         Get
@@ -191,8 +192,8 @@ Public Class clsPoints
             ' At least one non-point line is required. With none, trimming the final CRLF asks Mid
             ' for length -2, which throws and makes the read return -1.
             m_Comment = ""
-            'Mdlクラスに書く際に、Shift-JIS(ANSI)にしないと日本語が文字化けする
-            sr = New System.IO.StreamReader(strFile, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            'clsDataManage_DataTagと同じANSI(Encoding.Default)にしないと日本語が文字化けする
+            sr = New System.IO.StreamReader(strFile, System.Text.Encoding.Default)
 
             szTmp = sr.ReadToEnd()
             szW = Split(szTmp, vbCrLf)
@@ -223,6 +224,7 @@ Public Class clsPoints
 
             'メッセージの最後にできる改行を取る
             m_Comment = Mid(m_Comment, 1, Len(m_Comment) - Len(vbCrLf))
+            m_Tail = szW(UBound(szW) - 1)
 
             ' For example, 2001 processed lines return 2000, which matches the default ROW_POINT.
             rc = lAX - 1
@@ -266,10 +268,13 @@ Public Class clsPoints
             If Not (System.IO.File.Exists(strPath)) Then
                 Exit Try
             End If
-            'Mdlクラスに書く際に、Shift-JIS(ANSI)にしないと日本語が文字化けする
-            sw = New System.IO.StreamWriter(strPath, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            ' The comment and last lines are written back as the file holds them now.
+            Dim szRead(ROW_POINT, COL_POINT) As String
+            If m_GetPointsValue(szRead) = -1 Then Exit Try
+            'clsDataManage_DataTagと同じANSI(Encoding.Default)にしないと日本語が文字化けする
+            sw = New System.IO.StreamWriter(strPath, False, System.Text.Encoding.Default)
 
-            sw.Write(m_Comment)
+            sw.Write(m_Comment & vbCrLf)
 
             ' Lines are written in batches. The first write comes after 101 lines (szW reaches
             ' 100), later writes every 101 lines, and the remainder is written at the final row.
@@ -279,7 +284,8 @@ Public Class clsPoints
                 Next
                 ' Fields are joined with commas and are not quoted, so a value containing a comma
                 ' or line break reads back as different fields.
-                szTmp = szTmp & POINT_DATA & Join(szSetData, ",") & vbCrLf
+                ' Rows of comment lines hold no data and are not written.
+                If szSetData(0) IsNot Nothing Then szTmp = szTmp & POINT_DATA & Join(szSetData, ",") & vbCrLf
 
                 '結合数が100になるか最終データの場合書き込み
                 If szW >= 100 Then
@@ -295,6 +301,7 @@ Public Class clsPoints
                 End If
 
             Next
+            sw.Write(m_Tail & vbCrLf)
             rc = 0
             Exit Try
 

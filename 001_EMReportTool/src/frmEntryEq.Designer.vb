@@ -109,21 +109,21 @@ Partial Class frmEntryEq
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(403, 260)
+        Me.Label3.Location = New System.Drawing.Point(180, 47)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(65, 12)
         Me.Label3.TabIndex = 4
         Me.Label3.Text = "ファイルタイプ"
-        Me.Label3.Visible = False
+        Me.Label3.Visible = True
         '
         'cmbFileType
         '
         Me.cmbFileType.FormattingEnabled = True
-        Me.cmbFileType.Location = New System.Drawing.Point(405, 277)
+        Me.cmbFileType.Location = New System.Drawing.Point(250, 44)
         Me.cmbFileType.Name = "cmbFileType"
-        Me.cmbFileType.Size = New System.Drawing.Size(37, 20)
+        Me.cmbFileType.Size = New System.Drawing.Size(150, 20)
         Me.cmbFileType.TabIndex = 2
-        Me.cmbFileType.Visible = False
+        Me.cmbFileType.Visible = True
         '
         'btnDetail
         '

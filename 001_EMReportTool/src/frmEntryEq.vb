@@ -162,6 +162,7 @@ Public Class frmEntryEq
             For wintIndex = 0 To gFileType.TypeCount - 1
                 warrList.Add(gFileType.TypeInfo(wintIndex).TypeName)
             Next
+            wControl.DataSource = warrList
             ' 選択 リスト
             Me.txtFileType.Text = gFileType.TypeInfo(0).TypeName
 
@@ -405,7 +406,7 @@ Public Class frmEntryEq
                 '===============
                 .g_EntryItem.EqName = CStr(Me.txtEqName.Text)
 
-                .g_EntryItem.FileType = CStr(Me.txtFileType.Text)
+                .g_EntryItem.FileType = CStr(Me.cmbFileType.Text)
                 'NEO=㎰の周期設定
                 If m_blnPROLimitFlag = False Then
                     '収集した機器情報に従いコントロールの選択操作を実行
@@ -468,6 +469,7 @@ Public Class frmEntryEq
         Try
             With frmListEquipment
                 Me.txtEqName.Text = CStr(frmListEquipment.g_EntryItem.EqName)
+                If cmbFileType.FindStringExact(.g_EntryItem.FileType) <> -1 Then cmbFileType.SelectedIndex = cmbFileType.FindStringExact(.g_EntryItem.FileType)
 
                 'PROとNEO=㎰の周期設定
                 If m_blnPROLimitFlag = False Then
