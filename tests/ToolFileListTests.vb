@@ -16,13 +16,6 @@ Public Class ToolFileListTests
         End Using
     End Function
 
-    Private Shared Function OpenTagTab() As frmTool
-        Dim f As frmTool = OpenTool()
-        f.TabControl1.SelectedIndex = 2
-        CallPrivate(f, "TabControl1_SelectedIndexChanged", f.TabControl1, EventArgs.Empty)
-        Return f
-    End Function
-
     <Fact>
     Public Sub AddedEntryKeepsItsFileTypeAndTheFilesReadBack()
         Using f As frmTool = OpenTagTab()

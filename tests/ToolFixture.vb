@@ -59,6 +59,18 @@ Friend Module ToolFixture
         Return f
     End Function
 
+    ''' <summary>The tool on its tag tab, as choosing the tab shows it.</summary>
+    Friend Function OpenTagTab() As frmTool
+        Dim f As frmTool = OpenTool()
+        ShowTagTab(f)
+        Return f
+    End Function
+
+    Friend Sub ShowTagTab(ByVal f As frmTool)
+        f.TabControl1.SelectedIndex = 2
+        CallPrivate(f, "TabControl1_SelectedIndexChanged", f.TabControl1, EventArgs.Empty)
+    End Sub
+
     ''' <summary>Shows the page tab on the given page, as choosing the tab and the page does.</summary>
     Friend Sub ShowPage(ByVal f As frmTool, ByVal pageNo As Integer)
         f.numPg2_Page.Value = pageNo

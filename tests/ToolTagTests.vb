@@ -3,18 +3,6 @@ Imports EMReport_Tool
 ''' <summary>001's data-tag tab (データタグ設定) and the formula parser behind frmInputCalc.</summary>
 Public Class ToolTagTests
 
-    ''' <summary>The tool on its tag tab, as choosing the tab shows it.</summary>
-    Private Shared Function OpenTagTab() As frmTool
-        Dim f As frmTool = OpenTool()
-        ShowTagTab(f)
-        Return f
-    End Function
-
-    Private Shared Sub ShowTagTab(ByVal f As frmTool)
-        f.TabControl1.SelectedIndex = 2
-        CallPrivate(f, "TabControl1_SelectedIndexChanged", f.TabControl1, EventArgs.Empty)
-    End Sub
-
     Private Shared Function TagRow(ByVal f As frmTool, ByVal tagNo As Integer) As DataGridViewRow
         Return f.gridPg3_NewPointList.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("TagNo").Value) = tagNo)
     End Function
