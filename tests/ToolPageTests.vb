@@ -120,4 +120,18 @@ Public Class ToolPageTests
             Assert.Equal(before, File.ReadAllBytes(Path.Combine(BinDir, "pagelayout.ini")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PageListChoosesThePageToShow()
+        Using f As frmTool = OpenPageTab(1)
+            Using list As New FormDriver(Of frmListPage)(Sub(l)
+                                                             Assert.Equal({"2", "月報", "Monthly"}, {CStr(l.gridListPage(0, 0).Value), CStr(l.gridListPage(1, 0).Value), CStr(l.gridListPage(2, 0).Value)})
+                                                             l.gridListPage.CurrentCell = l.gridListPage(2, 0)
+                                                             CallPrivate(l, "gridListPage_CellClick", l.gridListPage, New DataGridViewCellEventArgs(2, 0))
+                                                         End Sub)
+                Click(f, "btnPg2_PageList_Click")
+            End Using
+            Assert.Equal({"2", "Monthly"}, {CStr(f.numPg2_Page.Value), f.txtPg2_PageTitle.Text})
+        End Using
+    End Sub
 End Class

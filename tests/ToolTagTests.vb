@@ -112,4 +112,31 @@ Public Class ToolTagTests
             Assert.Equal({"T1", "Tag1", "kWh", "FILE1"}, {"TagID", "TagName", "Unit", "TargetEquipment"}.Select(Function(c) CStr(TagRow(f, 2).Cells(c).Value)).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub FormulaDialogBuildsChecksAndStoresTheFormula()
+        Using f As frmTool = OpenTagTab()
+            Dim row As DataGridViewRow = TagRow(f, 2)
+            row.Cells("clmDispTagType").Value = "演算式"
+            CallPrivate(f, "mDataTag_SetDispDataToSaveData", row)
+            CallPrivate(f, "mDataTag_SetCellStyle", row)
+            Dim shown As frmInputCalc = Nothing
+            Using answers As New MessageBoxAnswers(DialogResult.OK),
+                  dialog As New FormDriver(Of frmInputCalc)(Sub(d)
+                                                                 shown = d
+                                                                 d.gridTag.ClearSelection()
+                                                                 d.gridTag.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("TagNo").Value) = 3).Selected = True
+                                                                 CallPrivate(d, "btnTag_Click", d.btnTagPlus, EventArgs.Empty)
+                                                                 CallPrivate(d, "btnTenKey_Click", d.btn2, EventArgs.Empty)
+                                                                 Click(d, "btnCheck_Click")
+                                                                 Click(d, "btnSave_Click")
+                                                             End Sub)
+                CallPrivate(f, "gridPg3_NewPointList_CellContentClick", f.gridPg3_NewPointList,
+                            New DataGridViewCellEventArgs(f.gridPg3_NewPointList.Columns("clmDispCalSetting").Index, row.Index))
+                Assert.Equal({"エラーはありません"}, answers.Texts)
+            End Using
+            shown.Dispose()
+            Assert.Equal("[TAG:3] + 2", CStr(row.Cells("CalString").Value))
+        End Using
+    End Sub
 End Class
