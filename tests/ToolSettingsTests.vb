@@ -48,16 +48,35 @@ Public Class ToolSettingsTests
     End Sub
 
     <Fact>
-    Public Sub TemplateWithoutItsSheetStopsTheSave()
+    Public Sub TemplateWithoutItsSheetAsksBeforeTheSave()
+        Dim sWarning As String = "日報のテンプレートにシート名「日報」がありません。" & vbNewLine & "正常に動作しない可能性があります。" & vbNewLine & "登録を続けますか？"
         Using f As frmTool = OpenTool()
             Dim before As Byte() = File.ReadAllBytes(mLoggerIni)
             f.cmbPg1_TimeHour.SelectedIndex = 7
             f.txtPg1_TempDay.Text = "Month_Template.xlsx"
             Using answers As New MessageBoxAnswers(DialogResult.No)
                 Click(f, "btnPg1_Save_Click")
-                Assert.Equal({"日報のテンプレートにシート名「日報」がありません。" & vbNewLine & "正常に動作しない可能性があります。" & vbNewLine & "登録を続けますか？"}, answers.Texts)
+                Assert.Equal({sWarning}, answers.Texts)
             End Using
             Assert.Equal(before, File.ReadAllBytes(mLoggerIni))
+            ' Yes carries on through the other checks to the save.
+            Using answers As New MessageBoxAnswers(DialogResult.Yes, DialogResult.OK)
+                Click(f, "btnPg1_Save_Click")
+                Assert.Equal({sWarning, "システム設定を保存します。" & vbNewLine & "よろしいですか？"}, answers.Texts)
+            End Using
+        End Using
+        Dim oLogger As New clsLogger()
+        Assert.Equal(0, oLogger.GetValues())
+        Assert.Equal("Month_Template.xlsx", oLogger.DayTemplate)
+    End Sub
+
+    <Fact>
+    Public Sub HiddenTagNameStaysHiddenWhenTheTagTabIsEnteredAgain()
+        Using f As frmTool = OpenTagTab()
+            f.rdoTagNonShow.Checked = True
+            Assert.False(f.gridPg3_NewPointList.Columns("TagName").Visible)
+            ShowTagTab(f)
+            Assert.False(f.gridPg3_NewPointList.Columns("TagName").Visible)
         End Using
     End Sub
 

@@ -290,6 +290,7 @@ Partial Public Class frmTool
                     out_errint = 1
                     Return out_errint
                 End If
+                subOpenExcelApplication()
             End If
         Else
             subCloseExcelApplication()
@@ -308,6 +309,7 @@ Partial Public Class frmTool
                     out_errint = 1
                     Return out_errint
                 End If
+                subOpenExcelApplication()
             End If
         Else
             subCloseExcelApplication()
@@ -548,6 +550,8 @@ Partial Public Class frmTool
             .Columns("TargetEquipment").Visible = False
             .Columns("ConstValue").Visible = False
             .Columns("CalString").Visible = False
+            ' The tag name follows the chosen display (タグ名称), as the columns are generated anew.
+            .Columns("TagName").Visible = rdoTagShow.Checked
         End With
 
         '演算式列は読み込み専用時は非表示にする

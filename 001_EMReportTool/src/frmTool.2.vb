@@ -434,8 +434,8 @@ Partial Public Class frmTool
         'ADD TO CHECK FILE TEMPLATE------
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-        ' Excel is opened once for all three checks. Every early exit restores the cursor and
-        ' closes it.
+        ' Excel is opened for the three checks. It is closed before each warning and opened again
+        ' when the user carries on; every early exit restores the cursor and closes it.
         subOpenExcelApplication()
         If System.IO.File.Exists(txtPg1_TempDay.Text) = True Then
             If fncTempSheetCheck(txtPg1_TempDay.Text, m_strDayReport) = False Then
@@ -444,6 +444,7 @@ Partial Public Class frmTool
                 If MessageBox.Show("日報のテンプレートにシート名「日報」がありません。" & vbNewLine & "正常に動作しない可能性があります。" & vbNewLine & "登録を続けますか？", "日報テンプレート", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
+                subOpenExcelApplication()
             End If
         Else
             Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -459,6 +460,7 @@ Partial Public Class frmTool
                 If MessageBox.Show("月報のテンプレートにシート名「月報」がありません。" & vbNewLine & "正常に動作しない可能性があります。" & vbNewLine & "登録を続けますか？", "月報テンプレート", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
                     Exit Sub
                 End If
+                subOpenExcelApplication()
             End If
         Else
             Me.Cursor = System.Windows.Forms.Cursors.Default
