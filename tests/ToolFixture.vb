@@ -3,8 +3,8 @@ Imports EMReport_Tool
 ''' <summary>
 ''' 001's start as basMain.Main makes it, and its main window as frmTool_Load fills it after the
 ''' licence check. That check refuses on every machine without the dongle (and ends the process),
-''' so the window is created and filled without running Load, as if a key for mode 2 with
-''' three tags and two transfer stations had been read.
+''' so the window is created, filled and shown without running Load, as if a key for mode 2
+''' with three tags and two transfer stations had been read.
 ''' </summary>
 Friend Module ToolFixture
     Friend Const TagCount As Integer = 3
@@ -48,6 +48,9 @@ Friend Module ToolFixture
             f.cmbPg2_ReportTypeD.Items.Add(sCycle)
         Next
         f.cmbPg2_ReportTypeD.SelectedIndex = f.cmbPg2_ReportTypeD.Items.Count - 1
+        For Each grid As DataGridView In {f.gridPg2_SelectPoint, f.gridPg2_MasterPoint}
+            AddHandler grid.CellMouseDown, DirectCast([Delegate].CreateDelegate(GetType(DataGridViewCellMouseEventHandler), f, "DataGridDrag_CellMouseDown"), DataGridViewCellMouseEventHandler)
+        Next
         CallPrivate(f, "mTabPage2_SetMasterPoint")
         CallPrivate(f, "mTabPage3_Initialize")
         CallPrivate(f, "mTabPage1_Setting")
@@ -56,6 +59,9 @@ Friend Module ToolFixture
         CallPrivate(f, "mCreateComboList_SUM", f.gridPg2_SelectPoint.Columns(11))
         CallPrivate(f, "ComboBoxChange")
         SetPrivate(f, "m_blnFirstFlg", False)
+        ' Shown without its Load, so that the controls take clicks as on screen.
+        RemoveHandler f.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), f, "frmTool_Load"), EventHandler)
+        f.Show()
         Return f
     End Function
 

@@ -122,16 +122,61 @@ Public Class ToolPageTests
     End Sub
 
     <Fact>
-    Public Sub PageListChoosesThePageToShow()
+    Public Sub PageListChoosesThePageToShowAndLeavesTheWindowEnabled()
         Using f As frmTool = OpenPageTab(1)
+            Using list As New FormDriver(Of frmListPage)(Sub(l) l.btnClose.PerformClick())
+                f.btnPg2_PageList.PerformClick()
+            End Using
+            Assert.Equal(1D, f.numPg2_Page.Value)
             Using list As New FormDriver(Of frmListPage)(Sub(l)
                                                              Assert.Equal({"2", "月報", "Monthly"}, {CStr(l.gridListPage(0, 0).Value), CStr(l.gridListPage(1, 0).Value), CStr(l.gridListPage(2, 0).Value)})
                                                              l.gridListPage.CurrentCell = l.gridListPage(2, 0)
-                                                             CallPrivate(l, "gridListPage_CellClick", l.gridListPage, New DataGridViewCellEventArgs(2, 0))
+                                                             CallPrivate(l.gridListPage, "OnCellClick", New DataGridViewCellEventArgs(2, 0))
                                                          End Sub)
-                Click(f, "btnPg2_PageList_Click")
+                f.btnPg2_PageList.PerformClick()
             End Using
             Assert.Equal({"2", "Monthly"}, {CStr(f.numPg2_Page.Value), f.txtPg2_PageTitle.Text})
+            Assert.True(f.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopiedPageHasPointsOfItsOwn()
+        Using f As frmTool = OpenPageTab(2)
+            Using answers As New MessageBoxAnswers(DialogResult.Yes)
+                f.btnPg2_CopyBase.PerformClick()
+                ShowPage(f, 3)
+                f.btnPg2_Copy.PerformClick()
+            End Using
+            f.gridPg2_SelectPoint(5, 0).Value = "MWh"
+            CallPrivate(f.gridPg2_SelectPoint, "OnCellEndEdit", New DataGridViewCellEventArgs(5, 0))
+            Assert.Equal({"MWh", "kWh"}, {gPageFile.Page(2).PointData(0).Unit, gPageFile.Page(1).PointData(0).Unit})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OperatorChosenInTheGridIsSavedAsItsCode()
+        Using f As frmTool = OpenPageTab(2)
+            f.gridPg2_SelectPoint(8, 1).Value = "＋"
+            CallPrivate(f.gridPg2_SelectPoint, "OnCellEndEdit", New DataGridViewCellEventArgs(8, 1))
+            Using answers As New MessageBoxAnswers(DialogResult.OK)
+                Click(f, "btnPg2_Save_Click")
+                Assert.Equal({"ページレイアウト設定を保存します。" & vbCrLf & "よろしいですか？"}, answers.Texts)
+            End Using
+        End Using
+        Dim oPages As New clsPages()
+        Assert.Equal(0, oPages.GetPages())
+        Assert.Equal({"3", "3"}, oPages.Page(1).PointData.Select(Function(p) p.Calculate).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PressedTagRowIsTheOneDragged()
+        Using f As frmTool = OpenPageTab(2)
+            Dim grid As DataGridView = f.gridPg2_MasterPoint
+            grid.ClearSelection()
+            grid.Rows(0).Selected = True
+            CallPrivate(grid, "OnCellMouseDown", New DataGridViewCellMouseEventArgs(0, 2, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            Assert.Equal({2}, CType(GetPrivate(f, "mRows"), DataGridViewSelectedRowCollection).Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray())
         End Using
     End Sub
 End Class

@@ -885,9 +885,10 @@ m_SelectPointDeleteExit:
             If lpBasePage <> -1 Then
                 ' The base page is copied before the shift, because the shift overwrites
                 ' Page(lpBasePage) whenever lpBasePage is at or after lpPosition. Structure
-                ' assignment copies the fields, but PointData is an array reference, so the copy
-                ' shares the base page's point array until one of them is resized.
+                ' assignment copies the fields; the point array is copied too, so the copy has
+                ' points of its own.
                 tDummy = Page(lpBasePage)
+                If tDummy.PointData IsNot Nothing Then tDummy.PointData = tDummy.PointData.Clone()
             End If
 
 

@@ -90,7 +90,7 @@ Public Class frmListPage
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         m_PageNo = 0
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub gridListPage_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridListPage.CellClick
@@ -106,7 +106,7 @@ Public Class frmListPage
 
         End Try
 
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     ''' <summary>

@@ -231,8 +231,8 @@ Partial Public Class frmTool
                     ' array index.
                     radioButton_Conll(gridPg2_SelectPoint.Item(8, e.RowIndex).Value).Checked = True
                     m_intRow = -1
-                    ' aaa still holds the text read before the cell was overwritten with its code.
-                    gPageFile.Page(Convert.ToInt32(numPg2_Page.Value - 1)).PointData(e.RowIndex).Calculate = aaa
+                    ' The page keeps the code that the cell now holds, not the text read before.
+                    gPageFile.Page(Convert.ToInt32(numPg2_Page.Value - 1)).PointData(e.RowIndex).Calculate = gridPg2_SelectPoint.Item(8, e.RowIndex).Value
                 Case 11 ' サンプル
                     aaa = gridPg2_SelectPoint.Item(e.ColumnIndex, e.RowIndex).Value
                     m_intRow = e.RowIndex

@@ -405,15 +405,15 @@ Partial Public Class frmTool
                 mGrid = m_Grid
                 ' Ascending order lets the drop handlers remove and insert rows by index.
                 mSelectedIndex = m_SortIndex()  '選択行を小さい行から並べる
+                ' Clearing the mouse-down point before the drag stops the mouse moves that the
+                ' drag loop hands this grid from starting a second drag.
+                mMousePoint = Point.Empty '値クリア
                 dde = m_Grid.DoDragDrop(mRows, DragDropEffects.All)    'ドラッグ処理開始
                 '一旦ドラッグでコピーした場合の戻り
                 If dde = DragDropEffects.Move Then
                     ' After a completed move, the insertion row is reset to -1 for the next drag.
                     mInsertIndex = -1
                 End If
-
-                ' Clearing the mouse-down point stops the same press from starting a second drag.
-                mMousePoint = Point.Empty '値クリア
             End If
         End If
 
@@ -432,6 +432,12 @@ Partial Public Class frmTool
             ' e.X and e.Y are relative to the cell; MouseMove compares grid-relative points.
             rect = m_Grid.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
             mMousePoint = New Point(rect.X + e.X, rect.Y + e.Y)
+            ' The grid moves its selection to the pressed row only after this event: a press
+            ' outside the selection drags the pressed row, a press on a selected row the selection.
+            If Not m_Grid.Rows(e.RowIndex).Selected Then
+                m_Grid.ClearSelection()
+                m_Grid.Rows(e.RowIndex).Selected = True
+            End If
             mRows = m_Grid.SelectedRows
             mDrag = True
         End If
