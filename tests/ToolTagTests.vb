@@ -9,7 +9,7 @@ Public Class ToolTagTests
 
     Private Shared Function SaveTags(ByVal f As frmTool) As List(Of String)
         Using answers As New MessageBoxAnswers(DialogResult.OK)
-            Click(f, "btnPg3_Save_Click")
+            f.btnPg3_Save.PerformClick()
             Return answers.Texts
         End Using
     End Function
@@ -30,6 +30,26 @@ Public Class ToolTagTests
         Dim r As DataRow = oTags.poDataTable.Select("TagNo = 2")(0)
         Assert.Equal({"F2", "Formula2", "4", "[TAG:1] + [TAG:3] * 2"}, {CStr(r("TagID")), CStr(r("TagName")), CStr(r("TagType")), CStr(r("CalString"))})
         Assert.Contains("CAL2=[TAG:1] + [TAG:3] * 2", File.ReadAllText(Path.Combine(BinDir, "Calculate.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub ChainedFormulasAreSavedAndALoopIsRefused()
+        Using f As frmTool = OpenTagTab()
+            For Each formula In {({1, "10 * 2"}), ({2, "[TAG:1] + 1"}), ({3, "[TAG:2] * 2"})}
+                With TagRow(f, formula(0))
+                    .Cells("TagID").Value = "F" & formula(0)
+                    .Cells("TagName").Value = "Formula" & formula(0)
+                    .Cells("clmDispTagType").Value = "演算式"
+                    .Cells("CalString").Value = formula(1)
+                End With
+            Next
+            Assert.Equal({"データタグ設定を保存します。" & vbNewLine & "よろしいですか？"}, SaveTags(f))
+            TagRow(f, 1).Cells("CalString").Value = "[TAG:3] + 1"
+            Assert.Equal({"タグNo.0001のタグ設定が不正です。演算式が不正です。(循環参照となるため、3番のタグは演算式に指定できません)"}, SaveTags(f))
+        End Using
+        Dim sCalculate As String = File.ReadAllText(Path.Combine(BinDir, "Calculate.ini"))
+        Assert.Contains("CAL1=10 * 2", sCalculate)
+        Assert.Contains("CAL3=[TAG:2] * 2", sCalculate)
     End Sub
 
     <Fact>
@@ -135,7 +155,7 @@ Public Class ToolTagTests
                             New DataGridViewCellEventArgs(f.gridPg3_NewPointList.Columns("clmDispCalSetting").Index, row.Index))
                 Assert.Equal({"エラーはありません"}, answers.Texts)
             End Using
-            shown.Dispose()
+            Assert.True(shown.IsDisposed)
             Assert.Equal("[TAG:3] + 2", CStr(row.Cells("CalString").Value))
         End Using
     End Sub

@@ -104,8 +104,7 @@ Public Class clsCalculateParser
     Public Sub Initialize(ByVal inMyTagNo As Integer, ByVal inTagList As DataTable)
         mnMyTagNo = inMyTagNo
         moTagList = inTagList
-        ' Does not clear moRefTagNoList, so entries added by an earlier Initialize call stay in
-        ' it.
+        moRefTagNoList.Clear()
         mMakeRefTag(inMyTagNo)
     End Sub
 

@@ -404,6 +404,7 @@ Partial Public Class frmTool
                     If ofrmClac.pbUpdateCalculate = True Then
                         Call mTabPage3_SetFlag()
                     End If
+                    ofrmClac.Dispose()
 
                     ' The style is refreshed even when nothing was updated, so the 設定 or 設定 *
                     ' label follows CalString after the dialog closes.
