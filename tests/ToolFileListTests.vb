@@ -9,9 +9,10 @@ Public Class ToolFileListTests
               entry As New FormDriver(Of frmEntryEq)(entryAction),
               list As New FormDriver(Of frmListEquipment)(Sub(l)
                                                               listAction(l)
-                                                              Click(l, "btnClose_Click")
+                                                              l.btnClose.PerformClick()
                                                           End Sub)
-            Click(f, "btnPg3_EquipmentList_Click")
+            f.btnPg3_EquipmentList.PerformClick()
+            Assert.True(f.Enabled)
             Return answers.Texts
         End Using
     End Function
@@ -19,13 +20,13 @@ Public Class ToolFileListTests
     <Fact>
     Public Sub AddedEntryKeepsItsFileTypeAndTheFilesReadBack()
         Using f As frmTool = OpenTagTab()
-            Dim texts = RunFileList(f, Sub(l) Click(l, "btnAdd_Click"),
+            Dim texts = RunFileList(f, Sub(l) l.btnAdd.PerformClick(),
                                     Sub(d)
                                         d.txtEqName.Text = "FILE2"
                                         d.ckTransfer.Checked = False
                                         d.cmbFileType.SelectedIndex = 1
                                         d.txtSaveFolder.Text = "DATA\FILE2"
-                                        Click(d, "btnSave_Click")
+                                        d.btnSave.PerformClick()
                                     End Sub)
             Assert.Equal({"保存します。よろしいですか。"}, texts)
         End Using
@@ -46,16 +47,16 @@ Public Class ToolFileListTests
     Public Sub DuplicateNameOrSaveFolderIsRefused()
         Using f As frmTool = OpenTagTab()
             Dim before As Byte() = File.ReadAllBytes(Path.Combine(BinDir, "FileEntry.ini"))
-            Dim texts = RunFileList(f, Sub(l) Click(l, "btnAdd_Click"),
+            Dim texts = RunFileList(f, Sub(l) l.btnAdd.PerformClick(),
                                     Sub(d)
                                         d.txtEqName.Text = "FILE1"
                                         d.ckTransfer.Checked = False
                                         d.txtSaveFolder.Text = "DATA\FILE3"
-                                        Click(d, "btnSave_Click")
+                                        d.btnSave.PerformClick()
                                         d.txtEqName.Text = "FILE2"
                                         d.txtSaveFolder.Text = "DATA\FILE1"
-                                        Click(d, "btnSave_Click")
-                                        Click(d, "btnClose_Click")
+                                        d.btnSave.PerformClick()
+                                        d.btnClose.PerformClick()
                                     End Sub)
             Assert.Equal({"ファイル名が重複しています。", "保存フォルダが重複しています。" & vbCrLf, "変更内容が保存されません。終了してもよろしいですか。"}, texts)
             Assert.Equal(before, File.ReadAllBytes(Path.Combine(BinDir, "FileEntry.ini")))
@@ -65,32 +66,39 @@ Public Class ToolFileListTests
     <Fact>
     Public Sub RenamedEntryIsRenamedInItsTags()
         Using f As frmTool = OpenTagTab()
-            RunFileList(f, Sub(l) Click(l, "btnModfiy_Click"),
+            RunFileList(f, Sub(l) l.btnModfiy.PerformClick(),
                         Sub(d)
                             d.txtEqName.Text = "FILE9"
-                            Click(d, "btnSave_Click")
+                            d.btnSave.PerformClick()
                         End Sub)
             Assert.Equal("FILE9", CStr(gDataTag.poDataTable.Select("TagNo = 1")(0)("TargetEquipment")))
             Assert.Contains("device=0001,FILE9,WebDLBOX_SETTING,", File.ReadAllText(Path.Combine(BinDir, "FileEntry.ini")))
+            Assert.Contains("point=0001,T1,Tag1,kWh,1,,FILE9,", File.ReadAllText(Path.Combine(BinDir, "PointEntry.ini")))
         End Using
     End Sub
 
     <Fact>
-    Public Sub FileTypeLayoutListShowsEachType()
-        LoadToolData()
-        Using f As New frmListCsv()
-            f.Show()
-            Dim texts As New List(Of String)
-            Dim collect As Action(Of Control) = Sub(c)
-                                                    If TypeOf c Is TextBox Then texts.Add(c.Text)
-                                                    For Each child As Control In c.Controls
-                                                        collect(child)
-                                                    Next
-                                                End Sub
-            collect(f)
-            Assert.Contains("LOGGER_B", texts)
-            Assert.Contains("b%.csv", texts)
-            Assert.Contains("WebDLBOX_SETTING", texts)
+    Public Sub DetailButtonShowsTheChosenFileType()
+        Dim texts As New List(Of String)
+        Dim collect As Action(Of Control) = Sub(c)
+                                                If TypeOf c Is TextBox Then texts.Add(c.Text)
+                                                For Each child As Control In c.Controls
+                                                    collect(child)
+                                                Next
+                                            End Sub
+        Using f As frmTool = OpenTagTab(),
+              csv As New FormDriver(Of frmListCsv)(Sub(l)
+                                                       collect(l)
+                                                       l.btnClose.PerformClick()
+                                                   End Sub)
+            RunFileList(f, Sub(l) l.btnModfiy.PerformClick(),
+                        Sub(d)
+                            d.cmbFileType.SelectedIndex = 1
+                            d.btnDetail.PerformClick()
+                            d.btnClose.PerformClick()
+                        End Sub)
         End Using
+        Assert.Contains("LOGGER_B", texts)
+        Assert.Contains("b%.csv", texts)
     End Sub
 End Class

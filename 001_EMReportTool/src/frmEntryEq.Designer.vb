@@ -109,7 +109,7 @@ Partial Class frmEntryEq
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(180, 47)
+        Me.Label3.Location = New System.Drawing.Point(150, 47)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(65, 12)
         Me.Label3.TabIndex = 4
@@ -119,21 +119,21 @@ Partial Class frmEntryEq
         'cmbFileType
         '
         Me.cmbFileType.FormattingEnabled = True
-        Me.cmbFileType.Location = New System.Drawing.Point(250, 44)
+        Me.cmbFileType.Location = New System.Drawing.Point(218, 44)
         Me.cmbFileType.Name = "cmbFileType"
-        Me.cmbFileType.Size = New System.Drawing.Size(150, 20)
+        Me.cmbFileType.Size = New System.Drawing.Size(110, 20)
         Me.cmbFileType.TabIndex = 2
         Me.cmbFileType.Visible = True
         '
         'btnDetail
         '
-        Me.btnDetail.Location = New System.Drawing.Point(384, 105)
+        Me.btnDetail.Location = New System.Drawing.Point(332, 42)
         Me.btnDetail.Name = "btnDetail"
-        Me.btnDetail.Size = New System.Drawing.Size(75, 24)
+        Me.btnDetail.Size = New System.Drawing.Size(96, 24)
         Me.btnDetail.TabIndex = 3
         Me.btnDetail.Text = "定義済タイプ詳細"
         Me.btnDetail.UseVisualStyleBackColor = True
-        Me.btnDetail.Visible = False
+        Me.btnDetail.Visible = True
         '
         'ckTransfer
         '

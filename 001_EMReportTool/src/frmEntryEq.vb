@@ -380,7 +380,8 @@ Public Class frmEntryEq
                 If Not .g_EntryItem.EqName = "" _
                 AndAlso Not .g_EntryItem.EqName = CStr(txtEqName.Text) Then
                     ' A rename is carried over only when an old name exists. It updates column 1
-                    ' of poPointList and every TargetEquipment row of gDataTag.poDataTable. This
+                    ' of poPointList, the list's points (g_PointItem, field 6 TargetEquipment) and
+                    ' every TargetEquipment row of gDataTag.poDataTable. This
                     ' must run before EqName is overwritten below, because the old name is read
                     ' from g_EntryItem. Single quotes are doubled so the name is valid inside the
                     ' RowFilter literal.
@@ -391,6 +392,11 @@ Public Class frmEntryEq
                             poPointList.Item(1, intCtr).Value = wNewName
                         End If
                     Next
+                    If .g_PointItem IsNot Nothing Then
+                        For intCtr = 0 To .g_PointItem.GetUpperBound(0)
+                            If .g_PointItem(intCtr, 6) = wOldName Then .g_PointItem(intCtr, 6) = wNewName
+                        Next
+                    End If
                     ' 収集情報の更新
                     Dim wDataView As New DataView(gDataTag.poDataTable, _
                                           "TargetEquipment = '" & wOldName.Replace("'", "''") & "'", _

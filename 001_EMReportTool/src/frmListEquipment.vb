@@ -254,7 +254,7 @@ Public Class frmListEquipment
 
         If m_UpdateFlag = 0 Then
             ' With no changes nothing is written to either file.
-            Me.Hide()
+            Me.DialogResult = Windows.Forms.DialogResult.OK
             Exit Sub
         End If
 
@@ -332,9 +332,9 @@ Public Class frmListEquipment
 
         strPoints = Nothing
 
-        ' The form is hidden rather than closed so the caller can still read pintUpdateFlag
-        ' afterwards.
-        Me.Hide()
+        ' The dialog ends through its result (OK, so FormClosing does not save again); the caller
+        ' reads pintUpdateFlag before it disposes the form.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 
