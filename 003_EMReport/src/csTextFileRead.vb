@@ -188,7 +188,7 @@ Public Class csTextFileRead
             o = Nothing
 
             'ファイルオープン
-            moReader = New IO.StreamReader(msFileName, System.Text.Encoding.Default)
+            moReader = New IO.StreamReader(msFileName, System.Text.Encoding.GetEncoding("Shift_JIS"))
             ' The count restarts with each open and is bumped before evAfterRead, so the first
             ' line is reported as row "1".
             mnRowCount = 0
