@@ -1,7 +1,7 @@
 Option Explicit On 
 
 ''' <summary>
-''' Reads and rewrites the point table in Pointentry.ini beside the executable. Public methods
+''' Reads and rewrites the point table in PointEntry.ini beside the executable. Public methods
 ''' return 0 on success, 1 on a handled failure and 99 on an exception, and ErrMessage holds the
 ''' reason.
 ''' </summary>
@@ -198,8 +198,8 @@ Public Class clsPoints
             szTmp = sr.ReadToEnd()
             szW = Split(szTmp, vbCrLf)
             szTmp = ""
-            ' The last two split pieces are never read, so the file must end with an empty line:
-            ' text ending in "\r\n\r\n" leaves two trailing empty pieces.
+            ' The last two split pieces are not rows: the closing line (BlankTag), kept as m_Tail,
+            ' and the empty piece after the final CRLF.
             For lJ = 0 To UBound(szW) - 2 '最後2つは空欄
 
                 szTmp = szW(lJ)
@@ -245,8 +245,9 @@ Public Class clsPoints
     End Function
 
     ''' <summary>
-    ''' The file must already exist. It is overwritten with the saved comment followed by rows
-    ''' 0..ROW_POINT, so szValues needs that many rows and eight columns.
+    ''' The file must already exist. It is rewritten with the header lines and the closing line it
+    ''' holds now, and between them the point lines of rows 0..ROW_POINT that hold data, so
+    ''' szValues needs that many rows and eight columns.
     ''' </summary>
     Private Function m_SetPointsValue(ByRef szValues(,) As String) As Integer
 

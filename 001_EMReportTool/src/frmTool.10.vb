@@ -84,8 +84,9 @@ Partial Public Class frmTool
         '全てのラジオボタンをFalseにする///////////////////////////////////////////////////////////////////////////////
         rdPg2_SumMove00.Checked = False
         ' Clearing every button, including the one just checked, raises this handler again for
-        ' that button. By then no button is checked, so that nested call writes nothing and only
-        ' clears again. The clearing also lets the same shift be picked again for the next row.
+        ' that button. By then no button is checked, so that nested call leaves the cell as it is,
+        ' writes the cell's value to the page data again, marks the tab and clears again. The
+        ' clearing also lets the same shift be picked again for the next row.
         rdPg2_SumMove01.Checked = False
         rdPg2_SumMove02.Checked = False
         rdPg2_SumMove03.Checked = False

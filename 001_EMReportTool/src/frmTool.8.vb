@@ -33,7 +33,10 @@ Partial Public Class frmTool
             intLimitNumber = 500
 
             ' Rows are followed by reference: each move within one grid shifts the rows after it.
-            Dim oMoveRows() As DataGridViewRow = mSelectedIndex.Select(Function(x) mGrid.Rows(x)).ToArray()
+            Dim oMoveRows(UBound(mSelectedIndex)) As DataGridViewRow
+            For i = 0 To UBound(mSelectedIndex)
+                oMoveRows(i) = mGrid.Rows(mSelectedIndex(i))
+            Next
             For i = 0 To UBound(mSelectedIndex)
                 Dim intRow As Integer = oMoveRows(i).Index
 

@@ -796,7 +796,8 @@ Partial Public Class frmTool
 
         ' Clearing every option lets the same option be chosen again for the next row, since
         ' clicking an already checked button raises no CheckedChanged. Clearing the checked button
-        ' re-enters this handler; with nothing checked, it writes no cell.
+        ' re-enters this handler; with nothing checked, it leaves the cell as it is and writes the
+        ' cell's value to the page data again, marking the tab.
         rdPg2_Calculate01.Checked = False
         rdPg2_Calculate02.Checked = False
         rdPg2_Calculate03.Checked = False

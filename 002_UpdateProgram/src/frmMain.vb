@@ -72,7 +72,8 @@ Public Class frmMain
 
             bUpdateMasterError = False
 
-            ' False selects the full *.ini and *.old update, not the master-only path.
+            ' The flag comes back True when a required ini file is missing or its backup or update
+            ' failed.
             basFileCopy.mainProcINI(bUpdateMasterError, strInstallPath, strBackupPath)
 
             If bUpdateMasterError Then

@@ -8,9 +8,8 @@
  *   case; a path written with "\" names the same file as with "/".
  * - USER32 GetSystemMenu and RemoveMenu: Mono draws its own title bar, so no menu item can be
  *   taken away; RemoveMenu answers 0, as the call does when nothing was removed.
- * - rijn.dll DecryptFile and EncryptFile: the file encryption of the program's hidden resource.
- *   Nothing is decoded or encoded here: -1 when the source file is missing, else -3 (the
- *   passphrase error).
+ * - rijn.dll DecryptFile: the file decryption of the program's hidden resource. Nothing is
+ *   decoded here: -1 when the source file is missing, else -3 (the passphrase error).
  */
 #include <ctype.h>
 #include <stdint.h>
@@ -175,23 +174,12 @@ int GetPrivateProfileStringA(const char *section, const char *key, const char *d
     ini_file ini;
     const char *value = NULL;
     char text[4096];
-    int start, end, line, used = 0;
+    int start, end, line;
 
     if (!buf || size <= 0)
         return 0;
     ini_load(path, &ini);
     start = section ? find_section(&ini, section, &end) : -1;
-    if (!key) {
-        /* Without a key: the section's key names, each ending with NUL, then one more NUL. */
-        for (line = start + 1; start >= 0 && line < end; line++)
-            if (key_name(ini.lines[line], text, sizeof text, &value))
-                list_add(buf, size, &used, text);
-        buf[used] = '\0';
-        if (size > 1 && used == 0)
-            buf[1] = '\0';
-        ini_free(&ini);
-        return used;
-    }
     line = start >= 0 ? find_key(&ini, start + 1, end, key, &value) : -1;
     if (line >= 0)
         trimmed(value, strlen(value), text, sizeof text);
@@ -209,28 +197,25 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
     ini_file ini;
     const char *old;
     char *entry;
-    int start, end, line, i, ok;
+    int start, end, line, ok;
 
     if (!section)
         return 0;
     ini_load(path, &ini);
     start = find_section(&ini, section, &end);
-    if (!key || !value) {
-        /* A Nothing key deletes the section, a Nothing value the key. */
-        int from = key ? (start >= 0 ? find_key(&ini, start + 1, end, key, &old) : -1) : start;
-        int to = key ? from + 1 : end;
-        if (from < 0) {
+    line = start >= 0 ? find_key(&ini, start + 1, end, key, &old) : -1;
+    if (!value) {
+        /* A Nothing value deletes the key. */
+        if (line < 0) {
             ini_free(&ini);
             return 1;
         }
-        for (i = from; i < to; i++)
-            free(ini.lines[i]);
-        memmove(ini.lines + from, ini.lines + to, sizeof(char *) * (ini.count - to));
-        ini.count -= to - from;
+        free(ini.lines[line]);
+        memmove(ini.lines + line, ini.lines + line + 1, sizeof(char *) * (ini.count - line - 1));
+        ini.count--;
     } else {
         entry = malloc(strlen(key) + strlen(value) + 2);
         sprintf(entry, "%s=%s", key, value);
-        line = start >= 0 ? find_key(&ini, start + 1, end, key, &old) : -1;
         if (line >= 0) {
             free(ini.lines[line]);
             ini.lines[line] = entry;
@@ -284,23 +269,13 @@ int RemoveMenu(void *hMenu, int nPosition, int wFlags)
     return 0;
 }
 
-static int64_t crypt_stand_in(const char *src)
+int64_t DecryptFile(const char *SrcPath, const char *DistPath, const char *Secret)
 {
-    char *name = unix_path(src);
+    char *name = unix_path(SrcPath);
     FILE *f = fopen(name, "rb");
     free(name);
     if (!f)
         return -1;
     fclose(f);
     return -3;
-}
-
-int64_t DecryptFile(const char *SrcPath, const char *DistPath, const char *Secret)
-{
-    return crypt_stand_in(SrcPath);
-}
-
-int64_t EncryptFile(const char *SrcPath, const char *DistPath, const char *Secret)
-{
-    return crypt_stand_in(SrcPath);
 }
