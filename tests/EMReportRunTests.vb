@@ -85,6 +85,42 @@ Public Class EMReportRunTests
     End Sub
 
     <Fact>
+    Public Sub OutputFolderIsChosenClearedAndFollowedByTheRun()
+        ' Mono's folder tree finds folders below the home folder.
+        Dim sFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        mForm.tbtnMake.Checked = True
+        TickPages(1)
+        ' The folder dialog's own OK, with the folder chosen in its tree.
+        Using chooser As New FormDriver(Of Form)(Sub(f)
+                                                     Dim dialog As Object = GetPrivate(f, "owner")
+                                                     CallByName(GetPrivate(dialog, "folderBrowserTreeView"), "SelectedPath", CallType.Set, sFolder)
+                                                     DirectCast(GetPrivate(dialog, "okButton"), Button).PerformClick()
+                                                 End Sub)
+            mForm.btnRefPos.PerformClick()
+        End Using
+        Assert.Equal(sFolder, mForm.txPos.Text)
+        Dim d As Date = Today.AddDays(-2)
+        Execute(d, d)
+        Assert.Contains(" /OutPath:" & sFolder & " ", RunLog())
+        mForm.btnOutputClear.PerformClick()
+        Assert.Equal("", mForm.txPos.Text)
+        File.Delete(mAutoLog)
+        Execute(d, d)
+        Assert.DoesNotContain("/OutPath", RunLog())
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksAndClosesOnYes()
+        Using answers As New MessageBoxAnswers(DialogResult.No, DialogResult.Yes)
+            mForm.btnCancel.PerformClick()
+            Assert.False(mForm.IsDisposed)
+            mForm.btnCancel.PerformClick()
+            Assert.Equal(2, answers.Texts.Count)
+        End Using
+        Assert.True(mForm.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub DayDataEditStartsTheEditorOrSaysItIsMissing()
         Dim d As Date = Today.AddDays(-4)
         mForm.dtStartDate.Value = d

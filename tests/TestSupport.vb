@@ -77,7 +77,7 @@ Friend Class MessageBoxAnswers
     End Sub
 End Class
 
-''' <summary>Acts once on the first visible form of type T: a modal dialog that the code opens.</summary>
+''' <summary>Acts once on the first modal dialog of type T that the code opens.</summary>
 Friend Class FormDriver(Of T As Form)
     Implements IDisposable
 
@@ -90,7 +90,7 @@ Friend Class FormDriver(Of T As Form)
     End Sub
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+        Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
         If f Is Nothing Then Exit Sub
         mTimer.Stop()
         mAction(f)

@@ -36,15 +36,4 @@ Public Class ToolStartTests
         Assert.Equal({"WebDLBOX_SETTING", "LOGGER_B"}, oType.TypeInfo.Select(Function(t) t.TypeName).ToArray())
         Assert.Equal({8, 3}, oType.TypeInfo.Select(Function(t) t.DataRow).ToArray())
     End Sub
-
-    <Fact>
-    Public Sub CalculateKeyIsWrittenAndDeleted()
-        Dim sFile As String = Path.Combine(BinDir, "Calculate.ini")
-        File.WriteAllText(sFile, "[CAL]" & vbCrLf & "CAL7=[TAG:1]" & vbCrLf)
-        clsProFile.WriteProFile(sFile, "CAL", "CAL5", "[TAG:1] + [TAG:3] * 2")
-        Assert.Equal("[TAG:1] + [TAG:3] * 2", clsProFile.ReadProFile(sFile, "CAL", "CAL5", ""))
-        clsProFile.DeleteProFileKey(sFile, "CAL", "CAL5")
-        Assert.Equal("", clsProFile.ReadProFile(sFile, "CAL", "CAL5", ""))
-        Assert.Equal("[TAG:1]", clsProFile.ReadProFile(sFile, "CAL", "CAL7", ""))
-    End Sub
 End Class

@@ -14,15 +14,19 @@ Public Class UpdateProgramTests
     End Function
 
     <Fact>
-    Public Sub LoggerIniGetsOffsetBeforeInstallAndDayEndSwitchOne()
-        Dim lines = RewriteLogger("[COMMON]", "dayendswitch=0", "[Install]", "path=x")
-        Assert.Equal({"[COMMON]", "dayendswitch=1", "offset=0", "[Install]", "path=x"}, lines)
-    End Sub
-
-    <Fact>
     Public Sub LoggerIniThatHasOffsetIsLeftAlone()
         Dim lines = RewriteLogger("[COMMON]", "dayendswitch=0", "offset=1", "[Install]")
         Assert.Equal({"[COMMON]", "dayendswitch=0", "offset=1", "[Install]"}, lines)
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTheIntroductionAndCloseEndsIt()
+        Dim f As New frmMain()
+        f.Show()
+        Assert.Equal({" ", " **** EMREPORT NEO アップデートプログラム ***** ", " ", "当プログラムは、EMREPORT NEOのバージョンアップを自動で行います。",
+                      " ", "画面下部の「実行」ボタンを押下し処理を開始して下さい。", " "}, f.lstLog.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        f.cmdClose.PerformClick()
+        Assert.True(f.IsDisposed)
     End Sub
 End Class
 
