@@ -157,8 +157,11 @@ Public Class ToolPageTests
     <Fact>
     Public Sub OperatorChosenInTheGridIsSavedAsItsCode()
         Using f As frmTool = OpenPageTab(2)
-            f.gridPg2_SelectPoint(8, 1).Value = "＋"
-            CallPrivate(f.gridPg2_SelectPoint, "OnCellEndEdit", New DataGridViewCellEventArgs(8, 1))
+            ' The grid's own edit: the combo's ＋ chosen, then committed.
+            f.gridPg2_SelectPoint.CurrentCell = f.gridPg2_SelectPoint(8, 1)
+            f.gridPg2_SelectPoint.BeginEdit(False)
+            DirectCast(f.gridPg2_SelectPoint.EditingControl, ComboBox).SelectedIndex = 2
+            Assert.True(f.gridPg2_SelectPoint.EndEdit())
             Using answers As New MessageBoxAnswers(DialogResult.OK)
                 Click(f, "btnPg2_Save_Click")
                 Assert.Equal({"ページレイアウト設定を保存します。" & vbCrLf & "よろしいですか？"}, answers.Texts)

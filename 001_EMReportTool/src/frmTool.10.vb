@@ -154,6 +154,9 @@ Partial Public Class frmTool
     Private Sub gridPg2_SelectPoint_CellBeginEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles gridPg2_SelectPoint.CellBeginEdit
         '削除行のインデックス取得
         mInsertIndex = e.RowIndex
+        ' Mono commits a combo cell's edit through the converter of the value the cell holds, so a
+        ' code held as a number could never take the chosen text: the code is held as text.
+        If TypeOf gridPg2_SelectPoint(e.ColumnIndex, e.RowIndex) Is DataGridViewComboBoxCell Then gridPg2_SelectPoint(e.ColumnIndex, e.RowIndex).Value = CStr(gridPg2_SelectPoint(e.ColumnIndex, e.RowIndex).Value)
     End Sub
     Private Sub gridPg2_SelectPoint_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gridPg2_SelectPoint.MouseUp
         m_blnDragFlag = False
