@@ -109,7 +109,7 @@ Partial Class frmEntryEq
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(150, 47)
+        Me.Label3.Location = New System.Drawing.Point(146, 47)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(65, 12)
         Me.Label3.TabIndex = 4
@@ -119,9 +119,9 @@ Partial Class frmEntryEq
         'cmbFileType
         '
         Me.cmbFileType.FormattingEnabled = True
-        Me.cmbFileType.Location = New System.Drawing.Point(218, 44)
+        Me.cmbFileType.Location = New System.Drawing.Point(226, 44)
         Me.cmbFileType.Name = "cmbFileType"
-        Me.cmbFileType.Size = New System.Drawing.Size(110, 20)
+        Me.cmbFileType.Size = New System.Drawing.Size(103, 20)
         Me.cmbFileType.TabIndex = 2
         Me.cmbFileType.Visible = True
         '
