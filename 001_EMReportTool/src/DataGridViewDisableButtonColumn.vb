@@ -92,13 +92,16 @@ Public Class DataGridViewDisableButtonCell
             If TypeOf Me.FormattedValue Is String Then
 
                 ' Falls back from the cell style to the column default, then to the grid's row
-                ' default.
+                ' default, then to the style passed to Paint.
                 Dim cotentFont As Font = Me.Style.Font
                 If cotentFont Is Nothing Then
                     cotentFont = Me.DataGridView.Columns(Me.ColumnIndex).DefaultCellStyle.Font
                 End If
                 If cotentFont Is Nothing Then
                     cotentFont = Me.DataGridView.RowsDefaultCellStyle.Font
+                End If
+                If cotentFont Is Nothing Then
+                    cotentFont = cellStyle.Font
                 End If
                 TextRenderer.DrawText(graphics, CStr(Me.FormattedValue), cotentFont, r, SystemColors.GrayText)
             End If
