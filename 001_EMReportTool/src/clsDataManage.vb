@@ -52,17 +52,19 @@ Public MustInherit Class clsDataManage
             Exit Function
         End If
 
-        ' A point after the first character is rejected as a decimal before any conversion is
-        ' tried.
-        If inData.IndexOf(".") > 0 Then
+        ' A point anywhere in the text is rejected as a decimal before any conversion is tried.
+        If inData.IndexOf(".") >= 0 Then
             poCheckException = New Exception("%FieldName%に小数は指定できません".Replace("%FieldName%", inFieldName))
             lIsCheckOK = False
             Exit Function
         End If
 
-        ' Text that passes IsNumeric but lies outside the Int32 range makes Convert.ToInt32
-        ' throw an OverflowException here rather than return False.
-        lnValue = Convert.ToInt32(inData)
+        ' Text that passes IsNumeric but cannot be read as an Int32 is rejected here as well.
+        If Int32.TryParse(inData, lnValue) = False Then
+            poCheckException = New Exception("%FieldName%に文字は指定できません".Replace("%FieldName%", inFieldName))
+            lIsCheckOK = False
+            Exit Function
+        End If
 
         '有効範囲か？
         If lnValue < inMinValue Then
@@ -99,7 +101,7 @@ Public MustInherit Class clsDataManage
             Exit Function
         End If
 
-        If inData.IndexOf(".") > 0 Then
+        If inData.IndexOf(".") >= 0 Then
             poCheckException = New Exception("%FieldName%に小数は指定できません".Replace("%FieldName%", inFieldName))
             lIsCheckOK = False
             Exit Function
