@@ -44,6 +44,16 @@ Public Class ToolFileListTests
     End Sub
 
     <Fact>
+    Public Sub FileOfEntriesAloneWithoutALastLineBreakIsRead()
+        ShipData("001_EMReportTool", "FileEntry.ini")
+        Dim sFile As String = Path.Combine(BinDir, "FileEntry.ini")
+        File.WriteAllText(sFile, File.ReadAllText(sFile).TrimEnd())
+        Dim items(,) As String = Nothing
+        Assert.Equal(0, New clsEntry().GetValues(items))
+        Assert.Equal("FILE1", items(0, 1))
+    End Sub
+
+    <Fact>
     Public Sub DuplicateNameOrSaveFolderIsRefused()
         Using f As frmTool = OpenTagTab()
             Dim before As Byte() = File.ReadAllBytes(Path.Combine(BinDir, "FileEntry.ini"))

@@ -218,6 +218,7 @@ Public Class clsEntry : Implements IDisposable
             ' succeeds.
             If UBound(szTmpValues, 2) > ROW_DEVICE Then
                 ReDim Preserve szTmpValues(COL_DEVICE, 999)
+                iCols = ROW_DEVICE + 1
                 m_ErrMessage = "収集ファイルが1000件を超えています"
             End If
             If iCols = 0 Then
@@ -234,7 +235,7 @@ Public Class clsEntry : Implements IDisposable
             ' Removes the CRLF the loop added after the last comment line. For a file "#a CRLF
             ' device=… CRLF", the split gives "#a", the entry and a final empty string, so the
             ' comment builds to "#a CRLF CRLF" and is trimmed to "#a CRLF".
-            m_Comment = Mid(m_Comment, 1, Len(m_Comment) - Len(vbCrLf))
+            If Len(m_Comment) >= Len(vbCrLf) Then m_Comment = Mid(m_Comment, 1, Len(m_Comment) - Len(vbCrLf))
 
             returnValue = (iCols - 1)
             m_RecordCount = iCols
@@ -314,9 +315,8 @@ Public Class clsEntry : Implements IDisposable
         Dim iRows As Integer = 0
         Try
             ' The first row whose field 1 equals the name wins, and its field 2 is returned. The
-            ' loop always runs to index 999, so with fewer rows and no earlier match the index
-            ' runs out and the result is 99.
-            For iRows = 0 To ROW_DEVICE
+            ' loop runs to the last row, at most index 999.
+            For iRows = 0 To Math.Min(UBound(szValues, 1), ROW_DEVICE)
                 If szValues(iRows, 1) = inName Then
                     outFileType = szValues(iRows, 2)
                     returnValue = 0
