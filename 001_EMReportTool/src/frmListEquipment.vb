@@ -316,7 +316,7 @@ Public Class frmListEquipment
                 objPt = New clsPoints(m_intPointCount)
                 intReturn = objPt.SetPoints(Me.g_PointItem)
                 If intReturn <> 0 Then
-                    MessageBox.Show(basMain.gEntryFile.ErrMessage, "終了", _
+                    MessageBox.Show(objPt.ErrMessage, "終了", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                 End If
@@ -650,7 +650,7 @@ Public Class frmListEquipment
                 ' The file kind is derived from the save-folder cell. A path containing LOGDATA is
                 ' labelled 実測ファイル, and one containing CALCDATA is labelled 演算ファイル. LOGDATA is
                 ' tested first, so a path containing both gets 実測ファイル.
-                strDataType = gridEquipment.Rows(inRow).Cells(9).Value
+                strDataType = UCase(gridEquipment.Rows(inRow).Cells(9).Value)
                 If strDataType Like "*" & m_strLOG & "*" Then
                     gridEquipment.Rows(inRow).Cells(11).Value = "実測ファイル"
                 ElseIf strDataType Like "*" & m_strCALC & "*" Then
