@@ -363,6 +363,8 @@ Partial Public Class frmTool
         Dim ofrmClac As frmInputCalc
         Dim oCalcCell As DataGridViewDisableButtonCell
 
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+
         strColumnName = ogridView.Columns(e.ColumnIndex).Name
 
         Select Case strColumnName
@@ -433,9 +435,13 @@ Partial Public Class frmTool
             ' Rows with TagNo 0 are hidden again after every sort.
             If gridPg3_NewPointList.Rows(intrRow).Cells("TagNo").Value = 0 Then
                 ' A row that holds the current cell cannot be hidden, so the current cell is moved
-                ' to the next row before this row is hidden.
+                ' to the next row, or cleared when there is no next row, before this row is hidden.
                 If gridPg3_NewPointList.Rows(intrRow).Selected = True Then
-                    gridPg3_NewPointList.CurrentCell = gridPg3_NewPointList.Rows(intrRow + 1).Cells("TagNo")
+                    If intrRow + 1 < gridPg3_NewPointList.RowCount Then
+                        gridPg3_NewPointList.CurrentCell = gridPg3_NewPointList.Rows(intrRow + 1).Cells("TagNo")
+                    Else
+                        gridPg3_NewPointList.CurrentCell = Nothing
+                    End If
                 End If
                 gridPg3_NewPointList.Rows(intrRow).Visible = False
             End If
