@@ -46,6 +46,9 @@ Partial Public Class frmTool
                     Cnt += 1
                 End If
             Next
+            If Cnt = 0 Then
+                Exit Sub
+            End If
             'クリップボードクリア
             My.Computer.Clipboard.Clear()
             'クリップボードにコピー
