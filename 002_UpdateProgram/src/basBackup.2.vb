@@ -63,7 +63,7 @@ Module basBackup
 
         Do Until strFileName = ""
 
-            FileCopy(strFileName, strBackupDestPath & "EXE\" & strFileName)
+            FileCopy(token & strFileName, strBackupDestPath & "EXE\" & strFileName)
             strFileName = Dir()
         Loop
 
@@ -71,7 +71,7 @@ Module basBackup
 
         Do Until strFileName = ""
 
-            FileCopy(strFileName, strBackupDestPath & "INI\" & strFileName)
+            FileCopy(token & strFileName, strBackupDestPath & "INI\" & strFileName)
             strFileName = Dir()
         Loop
 
