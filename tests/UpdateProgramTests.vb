@@ -109,6 +109,15 @@ Public Class UpdateRunTests
     End Sub
 
     <Fact>
+    Public Sub MissingOptionalIniIsLoggedAndTheUpdateGoesOn()
+        File.Delete(Path.Combine(mInstall, "FT.ini"))
+        Dim sLog As String = RunUpdate()
+        Assert.Contains("FT.iniが所定のフォルダに存在しません", sLog)
+        Assert.Contains("アップデート処理が完了しました。", sLog)
+        Assert.Equal("1.03.05", InstalledVersion())
+    End Sub
+
+    <Fact>
     Public Sub FailedCopyIsAnErrorAndKeepsTheVersion()
         File.Delete(Path.Combine(mUpdater, "File", "office.dll"))
         Dim sLog As String = RunUpdate()

@@ -112,12 +112,12 @@ Module basFileCopy
             End If
 
             ' Failures for Calculate.ini and FT.ini are logged but do not set the error flag.
-            System.IO.File.Copy(sInstallPathValue & "Calculate.ini", sBackupFolder & "INI\Calculate.ini", True)
+            If System.IO.File.Exists(sInstallPathValue & "Calculate.ini") Then System.IO.File.Copy(sInstallPathValue & "Calculate.ini", sBackupFolder & "INI\Calculate.ini", True)
             If System.IO.File.Exists(sBackupFolder & "\INI\Calculate.ini") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "Calculate.iniのバックアップに失敗しました")
             End If
 
-            System.IO.File.Copy(sInstallPathValue & "FT.ini", sBackupFolder & "INI\FT.ini", True)
+            If System.IO.File.Exists(sInstallPathValue & "FT.ini") Then System.IO.File.Copy(sInstallPathValue & "FT.ini", sBackupFolder & "INI\FT.ini", True)
             If System.IO.File.Exists(sBackupFolder & "\INI\FT.ini") = False Then
                 frmMain.lstLog.Items.Add(System.DateTime.Now & " : " & "FT.iniのバックアップに失敗しました")
             End If
