@@ -49,6 +49,8 @@ Module basInst
             End If
             lResult = -1
             Exit Function
+        Finally
+            pProcess.Dispose()
         End Try
 
     End Function
@@ -98,6 +100,8 @@ Module basInst
             lResult = -1
             Exit Function
 
+        Finally
+            pProcess.Dispose()
         End Try
 
     End Function
