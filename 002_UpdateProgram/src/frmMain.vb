@@ -110,6 +110,10 @@ Public Class frmMain
             lstLog.Items.Add(System.DateTime.Now & " : エラー内容 [" & ex.Message & "]")
             ' Rethrows after logging, so the exception still leaves the click handler.
             Throw
+        Finally
+            If liVALTENO IsNot Nothing Then
+                liVALTENO.Close()
+            End If
         End Try
     End Sub
 
