@@ -64,6 +64,17 @@ Public Class EMReportRunTests
     End Sub
 
     <Fact>
+    Public Sub EndDateIsFreeAgainWhenAYearlyReportIsTurnedOff()
+        mForm.tbtnMake.Checked = True
+        mForm.ucRepSel.peReportType = ucReportSelect.enReportType.ReportType_Year
+        Assert.False(mForm.dtEndDate.Enabled)
+        mForm.tbtnMake.Checked = False
+        Assert.True(mForm.dtEndDate.Enabled)
+        mForm.tbtnMake.Checked = True
+        Assert.False(mForm.dtEndDate.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub CollectionAloneSkipsTheReport()
         mForm.tbtnFTP.Checked = True
         Dim d As Date = Today.AddDays(-3)
@@ -130,7 +141,7 @@ Public Class EMReportRunTests
             If File.Exists(mEditLog) Then Exit For
             Threading.Thread.Sleep(50)
         Next
-        Assert.Equal("Get-" & d.ToString().Substring(0, 10) & "-" & d.AddDays(1).ToString().Substring(0, 10), File.ReadAllText(mEditLog).Trim())
+        Assert.Equal("Get-" & d.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "-" & d.AddDays(1).ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture), File.ReadAllText(mEditLog).Trim())
 
         Dim sEditor As String = Path.Combine(BinDir, "EMREPORT_Edit.exe")
         File.Move(sEditor, sEditor & ".away")

@@ -188,6 +188,7 @@ Public Class frmEMReport
                 dtStartDate.CustomFormat = "yyyy/MM/dd"
                 dtEndDate.Format = DateTimePickerFormat.Custom
                 dtEndDate.CustomFormat = "yyyy/MM/dd"
+                dtEndDate.Enabled = True
                 ucRepSel.SetEnabled(False)
                 ' Mode 3 uses the BL_ image set, as in subSelectVersion; other modes use the Gr_
                 ' set.
@@ -206,6 +207,7 @@ Public Class frmEMReport
                 If ucRepSel.peReportType = ucReportSelect.enReportType.ReportType_Day Then
                     tbtnSime.Checked = True
                 End If
+                dtEndDate.Enabled = (ucRepSel.peReportType <> ucReportSelect.enReportType.ReportType_Year)
                 ucRepSel.SetEnabled(True)
                 If m_intSelectmode = 3 Then
                     tbtnMake.BackgroundImage = My.Resources.BL_Repo_on
@@ -343,6 +345,7 @@ Public Class frmEMReport
                 ' processes with this name, i.e. another copy is already running.
                 MsgBox("既に起動しています。", MsgBoxStyle.Exclamation, Application.ProductName)
                 Me.Dispose()
+                Exit Sub
             End If
 
             '2017_7Q
@@ -365,6 +368,7 @@ Public Class frmEMReport
             If ucRepSel.pbLoadError = True Then         '2011_11Q
                 ' The form closes at load when the report selector reported a load error.
                 Me.Dispose()
+                Exit Sub
             End If
 
             '2017/11/02
@@ -722,9 +726,8 @@ Public Class frmEMReport
         '---------------------------------------------------
         lbErrFlg = False
         ' --- 日報 指定期間　過去
-        If inScreenInfo.eReportType = tpScreenInfo.enReportType.ReportType_Day Then
-            ' This start-not-after-end test applies only to the daily type. CSV ranges pass
-            ' through this block without an order test.
+        If inScreenInfo.eReportType = tpScreenInfo.enReportType.ReportType_Day Or inScreenInfo.eReportType = tpScreenInfo.enReportType.ReportType_CSV Then
+            ' This start-not-after-end test applies to the daily and CSV types.
             If inScreenInfo.dStartDate > inScreenInfo.dEndDate Then
                 Throw New csExceptionCheckMessage("開始日より終了日が過去の日付になっています。")
             End If
@@ -1039,6 +1042,10 @@ Public Class frmEMReport
         gr.DrawString(Application.ProductName, f, Brushes.White, 6, 6)
 
         gr.DrawString("Copyright by " & Application.CompanyName, f2, Brushes.White, 460, 25)
+        b.Dispose()
+        f.Dispose()
+        f2.Dispose()
+        gr.Dispose()
 
     End Sub
     Private Sub mPaintfooter()
@@ -1046,6 +1053,8 @@ Public Class frmEMReport
         Dim r As New Rectangle(0, Panel1.Top + Panel1.Height, Me.Width, Me.Height)
         Dim b As New Drawing2D.LinearGradientBrush(r, Color.Blue, Color.WhiteSmoke, Drawing2D.LinearGradientMode.ForwardDiagonal)
         gr.FillRectangle(b, r)
+        b.Dispose()
+        gr.Dispose()
     End Sub
     Public Function GetFormTitle() As String
         Return csFormTitle
@@ -1127,11 +1136,11 @@ Public Class frmEMReport
             dt_StartDate = dt_StartDate.Date
             Dim dt_EndDate As Date = Me.dtEndDate.Value
             dt_EndDate = dt_EndDate.Date
-            ' Takes the first 10 characters of the date in the current culture's format. With a
-            ' yyyy/MM/dd culture the argument becomes e.g. Get-2024/05/01-2024/05/03. These are
+            ' Formats the date as yyyy/MM/dd regardless of the current culture, so the argument
+            ' becomes e.g. Get-2024/05/01-2024/05/03. These are
             ' the raw picker dates, not the ones normalised by mGetInputDate.
-            Dim str_YYYYMMDD As String = dt_StartDate.ToString.Substring(0, 10)
-            Dim str_YYMMDD_End As String = dt_EndDate.ToString.Substring(0, 10)
+            Dim str_YYYYMMDD As String = dt_StartDate.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
+            Dim str_YYMMDD_End As String = dt_EndDate.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
             Dim str_Param As String = "Get-" & str_YYYYMMDD & "-" & str_YYMMDD_End
             System.Diagnostics.Process.Start(str_EMRProgramPath & "\" & csEMRPORT_Edit, str_Param)
         Catch ex As Exception
