@@ -164,7 +164,7 @@ Public Class clsEntry : Implements IDisposable
     Private Function m_GetDeviceValues(ByRef szValues(,) As String) As Integer
         Const FUNCTION_NAME As String = "m_GetAllValues"
         Dim returnValue As Integer = -1
-        Dim midway As IO.StreamReader = Nothing
+        Dim sr As IO.StreamReader = Nothing
         Dim strFilePath As String = My.Application.Info.DirectoryPath & "\" & DEVICEFILENAME
 
         Dim iRows As Integer = 0
@@ -183,14 +183,14 @@ Public Class clsEntry : Implements IDisposable
                 m_ErrMessage = "FileEntry.iniが見つかりません"
                 Exit Try
             End If
-            midway = New IO.StreamReader(strFilePath, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            sr = New IO.StreamReader(strFilePath, System.Text.Encoding.GetEncoding("Shift-JIS"))
 
             ReDim sData(COL_DEVICE)
             ReDim szTmpValues(COL_DEVICE, 0)
             m_Comment = ""
 
             '全行読み込む
-            strAllData = midway.ReadToEnd
+            strAllData = sr.ReadToEnd
             'データを行ごとに分けて配列に格納
             sBuf = Split(strAllData, vbCrLf, , CompareMethod.Binary)
             strAllData = ""
@@ -217,7 +217,7 @@ Public Class clsEntry : Implements IDisposable
             ' Entries past index 999 are dropped and ErrMessage is set, but the read still
             ' succeeds.
             If UBound(szTmpValues, 2) > ROW_DEVICE Then
-                ReDim Preserve szTmpValues(COL_DEVICE, 999)
+                ReDim Preserve szTmpValues(COL_DEVICE, ROW_DEVICE)
                 iCols = ROW_DEVICE + 1
                 m_ErrMessage = "収集ファイルが1000件を超えています"
             End If
@@ -244,9 +244,9 @@ Public Class clsEntry : Implements IDisposable
             m_ErrMessage = ex.Message
             m_ErrNumber = Err.Number
         Finally
-            If midway IsNot Nothing Then
-                midway.Close()
-                midway.Dispose()
+            If sr IsNot Nothing Then
+                sr.Close()
+                sr.Dispose()
             End If
             m_GetDeviceValues = returnValue
         End Try
@@ -260,7 +260,7 @@ Public Class clsEntry : Implements IDisposable
     Private Function m_SetDeviceValues(ByRef szValues(,) As String) As Integer
         Const FUNCTION_NAME As String = "m_SetDeviceValues"
         Dim returnValue As Integer = 1
-        Dim midway As IO.StreamWriter = Nothing
+        Dim sw As IO.StreamWriter = Nothing
         Dim strFilePath As String = My.Application.Info.DirectoryPath & "\" & DEVICEFILENAME
         Dim strDevice As String = ""
         Dim iItem As Integer = 0
@@ -269,12 +269,12 @@ Public Class clsEntry : Implements IDisposable
         ReDim szTmpValues(COL_DEVICE)
 
         Try
-            midway = New IO.StreamWriter(strFilePath, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            sw = New IO.StreamWriter(strFilePath, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
             ' The read splits on CRLF, which is also the line end off Windows.
-            midway.NewLine = vbCrLf
+            sw.NewLine = vbCrLf
             ' Written as is with no line break added, relying on the trailing break kept by the
             ' read.
-            midway.Write(m_Comment)
+            sw.Write(m_Comment)
 
             ' With no rows, only the comment text is written.
             If IsNothing(szValues) = True Then
@@ -287,7 +287,7 @@ Public Class clsEntry : Implements IDisposable
                     szTmpValues(iItem) = szValues(iRows, iItem)
                 Next
                 strDevice = DEVICE_DATA & Join(szTmpValues, ",")
-                midway.WriteLine(strDevice)
+                sw.WriteLine(strDevice)
 
             Next
 
@@ -298,9 +298,9 @@ Public Class clsEntry : Implements IDisposable
             m_ErrMessage = ex.Message
             m_ErrNumber = Err.Number
         Finally
-            If midway IsNot Nothing Then
-                midway.Close()
-                midway.Dispose()
+            If sw IsNot Nothing Then
+                sw.Close()
+                sw.Dispose()
             End If
             m_SetDeviceValues = returnValue
         End Try
