@@ -763,9 +763,8 @@ Public Class frmEMReport
         End If
 
         '2017_5Q
-        If inScreenInfo.dEndDate.AddMonths(-14) > inScreenInfo.dStartDate Then
-            ' The test uses the literal 14 while the message shows cMaxPeriodMonth, which is also
-            ' 14. For example, end 2024/03/31 minus 14 months is 2023/01/31, so start 2023/01/31
+        If inScreenInfo.dEndDate.AddMonths(-cMaxPeriodMonth) > inScreenInfo.dStartDate Then
+            ' For example, end 2024/03/31 minus 14 months is 2023/01/31, so start 2023/01/31
             ' passes and 2023/01/30 is rejected.
             Throw New csExceptionCheckMessage("期間の指定できる範囲は" & cMaxPeriodMonth.ToString() & "ヶ月間までです。")
         End If
