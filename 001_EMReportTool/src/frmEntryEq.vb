@@ -378,7 +378,7 @@ Public Class frmEntryEq
                 ' NO変更があった場合に設定を行う
                 '===============
                 If Not .g_EntryItem.EqName = "" _
-                AndAlso Not .g_EntryItem.EqName = CStr(txtEqName.Text) Then
+                AndAlso Not .g_EntryItem.EqName = txtEqName.Text Then
                     ' A rename is carried over only when an old name exists. It updates column 1
                     ' of poPointList, the list's points (g_PointItem, field 6 TargetEquipment) and
                     ' every TargetEquipment row of gDataTag.poDataTable. This
@@ -410,9 +410,9 @@ Public Class frmEntryEq
                 '===============
                 ' データ格納
                 '===============
-                .g_EntryItem.EqName = CStr(Me.txtEqName.Text)
+                .g_EntryItem.EqName = Me.txtEqName.Text
 
-                .g_EntryItem.FileType = CStr(Me.cmbFileType.Text)
+                .g_EntryItem.FileType = Me.cmbFileType.Text
                 'NEO=㎰の周期設定
                 If m_blnPROLimitFlag = False Then
                     '収集した機器情報に従いコントロールの選択操作を実行
@@ -439,18 +439,18 @@ Public Class frmEntryEq
                 ' transfer is on.
                 If ckTransfer.Checked = True Then
                     .g_EntryItem.FTPFlag = 1
-                    .g_EntryItem.UserName = CStr(Me.txtUserName.Text)
-                    .g_EntryItem.IPAddr = CStr(Me.txtIPAddress.Text)
-                    .g_EntryItem.Password = CStr(Me.txtPassword.Text)
-                    .g_EntryItem.FolderTrans = CStr(Me.txtTransferFolder.Text)
+                    .g_EntryItem.UserName = Me.txtUserName.Text
+                    .g_EntryItem.IPAddr = Me.txtIPAddress.Text
+                    .g_EntryItem.Password = Me.txtPassword.Text
+                    .g_EntryItem.FolderTrans = Me.txtTransferFolder.Text
                 Else
                     .g_EntryItem.FTPFlag = 0
-                    .g_EntryItem.UserName = CStr(Me.txtUserName.Text)
-                    .g_EntryItem.IPAddr = CStr(Me.txtIPAddress.Text)
-                    .g_EntryItem.Password = CStr(Me.txtPassword.Text)
-                    .g_EntryItem.FolderTrans = CStr(Me.txtTransferFolder.Text)
+                    .g_EntryItem.UserName = Me.txtUserName.Text
+                    .g_EntryItem.IPAddr = Me.txtIPAddress.Text
+                    .g_EntryItem.Password = Me.txtPassword.Text
+                    .g_EntryItem.FolderTrans = Me.txtTransferFolder.Text
                 End If
-                .g_EntryItem.FileTrans = CStr(Me.txtTransferFile.Text)
+                .g_EntryItem.FileTrans = Me.txtTransferFile.Text
                 .g_EntryItem.FolderSave = Me.txtSaveFolder.Text
             End With
         Catch ex As Exception

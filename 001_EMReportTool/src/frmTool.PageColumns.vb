@@ -518,7 +518,7 @@ Partial Public Class frmTool
         If numPg2_Page.Value = 0 Then
             Exit Sub
         Else
-            gPageFile.Page(numPg2_Page.Value - 1).PageSheetName = CStr(txtPageSheetName.Text)
+            gPageFile.Page(numPg2_Page.Value - 1).PageSheetName = txtPageSheetName.Text
         End If
 
         'タグ更新
