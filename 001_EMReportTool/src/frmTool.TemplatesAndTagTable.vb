@@ -345,10 +345,7 @@ Partial Public Class frmTool
 
         Return out_errint
     End Function
-    ''' <summary>
-    ''' This runs when the point grid loses focus, not on a cell click.
-    ''' </summary>
-    Private Sub gridPg2_SelectPoint_CellContentClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridPg2_SelectPoint.LostFocus
+    Private Sub gridPg2_SelectPoint_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridPg2_SelectPoint.LostFocus
         m_blnLine = False
     End Sub
 
