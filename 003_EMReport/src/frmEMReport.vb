@@ -207,7 +207,6 @@ Public Class frmEMReport
                 If ucRepSel.peReportType = ucReportSelect.enReportType.ReportType_Day Then
                     tbtnSime.Checked = True
                 End If
-                dtEndDate.Enabled = (ucRepSel.peReportType <> ucReportSelect.enReportType.ReportType_Year)
                 ucRepSel.SetEnabled(True)
                 If m_intSelectmode = 3 Then
                     tbtnMake.BackgroundImage = My.Resources.BL_Repo_on
