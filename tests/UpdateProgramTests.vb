@@ -123,5 +123,11 @@ Public Class UpdateRunTests
         Dim sLog As String = RunUpdate()
         Assert.Contains("アップデート処理中にエラーが発生しました。", sLog)
         Assert.Equal("1.03.02", InstalledVersion())
+
+        ' An install without TEMPLATE fails in the backup; the error is logged and the updater stays open.
+        Directory.Delete(Path.Combine(mInstall, "TEMPLATE"), True)
+        sLog = RunUpdate()
+        Assert.Contains("エラー内容 [", sLog)
+        Assert.Equal("1.03.02", InstalledVersion())
     End Sub
 End Class

@@ -108,8 +108,6 @@ Public Class frmMain
         Catch ex As Exception
             lstLog.Items.Add(System.DateTime.Now & " : アップデート処理中にエラーが発生しました。")
             lstLog.Items.Add(System.DateTime.Now & " : エラー内容 [" & ex.Message & "]")
-            ' Rethrows after logging, so the exception still leaves the click handler.
-            Throw
         Finally
             If liVALTENO IsNot Nothing Then
                 liVALTENO.Close()
