@@ -72,7 +72,8 @@ Public Class ToolTagTests
     <Fact>
     Public Sub DeletedTagLeavesThePagesThatUseIt()
         Using f As frmTool = OpenTool()
-            WritePages(MonthPage)
+            WritePages(MonthPage, "page=3,1,1,1,Twice,1,1,60,2,3,0,0,Month_Template.xlsx,2,3,4,5,6,7,6,8,9,7,9,8,40,8,60,月報,3," &
+                                  "3,m3,0,10,0,1,3,m3,0,10,0,1,1,kWh,2,1,3,-2")
             Assert.Equal(0, gPageFile.GetPages())
             ShowTagTab(f)
             f.gridPg3_NewPointList.ClearSelection()
@@ -85,6 +86,7 @@ Public Class ToolTagTests
         Dim oPages As New clsPages()
         Assert.Equal(0, oPages.GetPages())
         Assert.Equal({1}, oPages.Page(1).PointData.Select(Function(p) p.No).ToArray())
+        Assert.Equal({1}, oPages.Page(2).PointData.Select(Function(p) p.No).ToArray())
     End Sub
 
     ''' <summary>The parser as frmInputCalc's チェック runs it for tag 3, with tag 2 a formula that refers to 3.</summary>

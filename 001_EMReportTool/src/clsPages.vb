@@ -819,6 +819,9 @@ SetPagesExit:
                         dwRows = .PointCount
 
                         For dwPointCount = 0 To .PointCount - 1
+                            ' The bound was fixed when the loop began, so it stops at the count
+                            ' that is left after removals.
+                            If dwPointCount >= .PointCount Then Exit For
                             If .PointData(dwPointCount).No = lpPointNo Then
 
                                 ' The Or is zero only when both the index and PointCount - 1 are
@@ -841,7 +844,7 @@ SetPagesExit:
                                 End If
 
                                 ' Otherwise later points move up one slot before the array shrinks
-                                ' by one.
+                                ' by one, and the point moved into this slot is checked next.
                                 For dwIndex = dwPointCount To .PointCount - 2
                                     .PointData(dwIndex) = .PointData(dwIndex + 1)
                                 Next dwIndex
@@ -850,6 +853,7 @@ SetPagesExit:
                                 ReDim Preserve .PointData(dwRows)
                                 .PointCount = dwRows
                                 lpCount = lpCount + 1
+                                dwPointCount = dwPointCount - 1
 
                             End If
                         Next dwPointCount
