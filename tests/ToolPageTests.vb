@@ -109,6 +109,30 @@ Public Class ToolPageTests
     End Sub
 
     <Fact>
+    Public Sub RevertReadsThePagesAgainAfterAFailedRead()
+        Dim sAsk As String = "ページレイアウトを保存します。よろしいですか？"
+        Using f As frmTool = OpenPageTab(2)
+            File.WriteAllLines(Path.Combine(BinDir, "pagelayout.ini"), {"[PAGE]", MonthPage})
+            f.txtPg2_PageTitle.Text = "Edited"
+            Click(f, "txtPg2_PageTitle_Validated")
+            Using answers As New MessageBoxAnswers(DialogResult.No, DialogResult.OK)
+                f.TabControl1.SelectedIndex = 0
+                Assert.Equal({sAsk, "取消し処理中にエラーが発生しました。" & vbCrLf & "件数不一致"}, answers.Texts)
+            End Using
+            WritePages(MonthPage.Replace(",Monthly,", ",Fixed,"))
+            Using answers As New MessageBoxAnswers(DialogResult.No)
+                f.TabControl1.SelectedIndex = 1
+                f.txtPg2_PageTitle.Text = "Edited"
+                Click(f, "txtPg2_PageTitle_Validated")
+                f.TabControl1.SelectedIndex = 0
+                Assert.Equal({sAsk}, answers.Texts)
+            End Using
+            f.TabControl1.SelectedIndex = 1
+            Assert.Equal("Fixed", f.txtPg2_PageTitle.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CheckErrorStopsTheSave()
         Dim sSecond As String = MonthPage.Replace("page=2,", "page=3,").Replace(",Monthly,", ",Second,")
         Using f As frmTool = OpenPageTab(1, MonthPage, sSecond)

@@ -108,15 +108,19 @@ Public Class clsPages
             wRetCode = m_GetPagesValue()
             If wRetCode = -1 Then
                 m_ErrMessage = "pagelayout.iniが見つかりません"
-                Erase Page
+                For i As Integer = 0 To ROW_DATA
+                    m_ClearPage(i)
+                Next
             Else
                 ' Success needs exactly ROW_DATA + 1 page lines. Any other count, or no file,
-                ' erases Page and returns 1 with ErrMessage set. Return codes in these public
-                ' methods: 0 success, 1 handled failure, ROW_DATA if an exception reaches this
-                ' level.
+                ' leaves every page blank, as ClearPage leaves one, and returns 1 with ErrMessage
+                ' set. Return codes in these public methods: 0 success, 1 handled failure,
+                ' ROW_DATA if an exception reaches this level.
                 If wRetCode <> ROW_DATA Then
                     m_ErrMessage = "件数不一致"
-                    Erase Page
+                    For i As Integer = 0 To ROW_DATA
+                        m_ClearPage(i)
+                    Next
                 Else
                     GetPages = 0
                 End If
