@@ -178,8 +178,6 @@ Public Class csTextFileRead
             'ファイルオープン前処理 ------------------------
             o = New csBeforeOpenEventArgs(msFileName)
             ovBeforeOpen(Me, o)
-            ' This cancel is caught below and rethrown as csExceptionMessage, so callers get a
-            ' message exception, not csExceptionCancel.
             If o.pbProcessCancel Then
                 mbProcessCancel = True
                 o = Nothing
@@ -199,9 +197,13 @@ Public Class csTextFileRead
             m = Nothing
 
         Catch ex As Exception
-            ' Every failure in this block, including a handler exception, is reported under
-            ' one of these two messages. Which one depends only on whether the file name is
-            ' empty.
+            ' A cancel, or an exception of a handler (o or m is still set), is passed on after
+            ' the file is closed. A failure to open is reported under one of these two messages,
+            ' which depends only on whether the file name is empty.
+            If TypeOf ex Is csExceptionCancel OrElse o IsNot Nothing OrElse m IsNot Nothing Then
+                uClose()
+                Throw
+            End If
             moReader = Nothing
             If msFileName = "" Then
                 Throw New csExceptionMessage("ファイル名を設定してください。")
@@ -269,9 +271,9 @@ Public Class csTextFileRead
             End If
 
         Catch ex As Exception
-            ' A reader that is Nothing is reported as not opened. Any other error closes the
-            ' file first and then rethrows the original exception.
-            If moReader Is Nothing Then
+            ' A reader that is Nothing is reported as not opened, unless a cancel closed it. Any
+            ' other error closes the file first and then rethrows the original exception.
+            If moReader Is Nothing AndAlso Not TypeOf ex Is csExceptionCancel Then
                 Throw New csExceptionMessage("ファイルをオープンしていません。")
             Else
                 uClose()
